@@ -1,0 +1,63 @@
+Imports CitizenServ.BLL
+Imports CitizenServ.Objects
+Imports CitizenServ.DAL
+
+Public Class API
+
+    Public Enum ButtonTag
+        tagClose
+        tagNew
+        tagEdit
+        tagDelete
+        tagFirst
+        tagPrevious
+        tagNext
+        tagLast
+        tagSave
+        tagPrint
+        tagSearch
+        tagHelp
+    End Enum
+
+    Public Shared ConnectionMode As String = "DATABASE"
+    Public Shared UserID As Integer = -1
+    Public Shared UserActions As ActionCollection
+
+    ''' <summary>
+    ''' Returns False until UserActions is loaded; otherwise scans every entry for a matching
+    ''' ActionID.
+    ''' </summary>
+    Public Shared Function HasAction(ByVal ActionID As Integer) As Boolean
+        If UserActions Is Nothing Then
+            Return False
+        End If
+
+        Dim i As Integer
+        For i = 0 To UserActions.Count - 1
+            If UserActions.Item(i).ActionID = ActionID Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    Public Shared Sub ShowHelp(ByVal FormName As String)
+        Dim strPath As String
+        Dim strPathDirectory As String
+
+        ' A missing page is skipped silently; an error while opening it is shown to the user, not
+        ' rethrown.
+        Try
+            ' This check resolves Help\ against the working directory, while the opened path is
+            ' built from the executable's folder.
+            If IO.File.Exists(String.Concat("Help\", FormName, ".htm")) Then
+                strPath = IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
+                strPathDirectory = String.Concat(strPath, "\Help\", FormName, ".htm")
+                System.Diagnostics.Process.Start(strPathDirectory)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class frm_ManageDB
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Database As System.Windows.Forms.TextBox
+    Friend WithEvents txt_SQLServer As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents UiButton2 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButton1 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_Update_Report As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButton3 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_User_Update As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Passwd_Update As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_BackUp_Update As System.Windows.Forms.CheckBox
+    Friend WithEvents UiGroupBox2 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents chk_BackUp_ReCon As System.Windows.Forms.CheckBox
+    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_SaveTo_Path As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_Bak_Path As System.Windows.Forms.TextBox
+    Friend WithEvents ubt_Bak_Path As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_Exec_Close As Janus.Windows.EditControls.UIButton
+    Friend WithEvents PictureBox_Exec_Restore As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Exec_Restore As System.Windows.Forms.Label
+    Friend WithEvents PictureBox_Exec_BackUp As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Exec_BackUp As System.Windows.Forms.Label
+    Friend WithEvents ubt_Exec_SaveTo As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_Exec_Restore As Janus.Windows.EditControls.UIButton
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents UiButton4 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txt_Dim_Passwd As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Dim_User As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Dim_Base As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Dim_Server As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents ubt_DimConn_Save As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_CheckConn As Janus.Windows.EditControls.UIButton
+    Friend WithEvents lbl_Status_Dim As System.Windows.Forms.Label
+    Friend WithEvents ubt_Exec_BackUp As Janus.Windows.EditControls.UIButton
+End Class
