@@ -5,7 +5,6 @@ Imports System.Environment
 Imports System.Xml.Serialization
 Imports System.IO
 Imports System.Text
-Imports System.String
 
 Imports System.Security.Cryptography
 

@@ -290,7 +290,7 @@ Partial Public Class Provide_Data
 
 #Region "Action"
 
-    Public Shared Function AddSqlAction(ByVal e As Action) As Long
+    Public Shared Function AddSqlAction(ByVal e As CitizenServ.Objects.Action) As Long
         Dim result As Long = -1
         Dim cn As SqlConnection = GetNewConnection()
         Dim cmd As New SqlCommand
@@ -332,7 +332,7 @@ Partial Public Class Provide_Data
 
     End Function
 
-    Public Shared Sub UpdateSqlAction(ByVal e As Action)
+    Public Shared Sub UpdateSqlAction(ByVal e As CitizenServ.Objects.Action)
         Dim cn As SqlConnection = GetNewConnection()
         Dim cmd As New SqlCommand
         cmd.Connection = cn

@@ -164,7 +164,7 @@ Public Class Aitisi
     ''' For the Date getters, a value CType cannot turn into a Date, such as DBNull, is caught and
     ''' returns Nothing. A caller therefore cannot tell a missing date from an unconvertible one.
     ''' </summary>
-    Public Property AActualEndDate() As Object
+    Public Property AActualEndDate() As Object Implements CitizenServ.Interfaces.IAitisi.AActualEndDate
 
         Get
 
@@ -191,7 +191,7 @@ Public Class Aitisi
     ''' The String getters have no Try and check only for Nothing. A value CType cannot convert to
     ''' String reaches the caller as an exception.
     ''' </summary>
-    Public Property ACatDescr() As Object
+    Public Property ACatDescr() As Object Implements CitizenServ.Interfaces.IAitisi.ACatDescr
 
         Get
 
@@ -206,7 +206,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AComment() As Object
+    Public Property AComment() As Object Implements CitizenServ.Interfaces.IAitisi.AComment
 
         Get
 
@@ -221,7 +221,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property ACommentInt() As Object
+    Public Property ACommentInt() As Object Implements CitizenServ.Interfaces.IAitisi.ACommentInt
 
         Get
 
@@ -236,7 +236,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property ADateIn() As Object
+    Public Property ADateIn() As Object Implements CitizenServ.Interfaces.IAitisi.ADateIn
 
         Get
 
@@ -255,7 +255,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property ADateReceived() As Object
+    Public Property ADateReceived() As Object Implements CitizenServ.Interfaces.IAitisi.ADateReceived
 
         Get
 
@@ -274,7 +274,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AEidosDescr() As Object
+    Public Property AEidosDescr() As Object Implements CitizenServ.Interfaces.IAitisi.AEidosDescr
 
         Get
 
@@ -294,7 +294,7 @@ Public Class Aitisi
     ''' non-numeric text and numbers outside the Integer range, such as 3000000000. A fractional
     ''' value rounds to even: 2.5 gives 2 and 3.5 gives 4.
     ''' </summary>
-    Public Property AEidosID() As Object
+    Public Property AEidosID() As Object Implements CitizenServ.Interfaces.IAitisi.AEidosID
 
         Get
 
@@ -313,7 +313,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AitisiID() As Object
+    Public Property AitisiID() As Object Implements CitizenServ.Interfaces.IAitisi.AitisiID
 
         Get
 
@@ -335,7 +335,7 @@ Public Class Aitisi
     ''' <summary>
     ''' The cost is handed back as a String, so callers must parse it before doing any arithmetic.
     ''' </summary>
-    Public Property AParalaviCost() As Object
+    Public Property AParalaviCost() As Object Implements CitizenServ.Interfaces.IAitisi.AParalaviCost
 
         Get
 
@@ -350,7 +350,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AParalaviDescr() As Object
+    Public Property AParalaviDescr() As Object Implements CitizenServ.Interfaces.IAitisi.AParalaviDescr
 
         Get
 
@@ -365,7 +365,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AParalaviID() As Object
+    Public Property AParalaviID() As Object Implements CitizenServ.Interfaces.IAitisi.AParalaviID
 
         Get
 
@@ -384,7 +384,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AProjectEndDate() As Object
+    Public Property AProjectEndDate() As Object Implements CitizenServ.Interfaces.IAitisi.AProjectEndDate
 
         Get
 
@@ -403,7 +403,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AProtok() As Object
+    Public Property AProtok() As Object Implements CitizenServ.Interfaces.IAitisi.AProtok
 
         Get
 
@@ -422,7 +422,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AStatusID() As Object
+    Public Property AStatusID() As Object Implements CitizenServ.Interfaces.IAitisi.AStatusID
 
         Get
 
@@ -441,7 +441,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AText() As Object
+    Public Property AText() As Object Implements CitizenServ.Interfaces.IAitisi.AText
 
         Get
 
@@ -461,7 +461,7 @@ Public Class Aitisi
     ''' out-of-range value throws to the caller instead of giving Nothing. A Boolean True reads as
     ''' -1 and False as 0.
     ''' </summary>
-    Public Property U_bWRequest() As Object
+    Public Property U_bWRequest() As Object Implements CitizenServ.Interfaces.IAitisi.U_bWRequest
 
         Get
 
@@ -476,7 +476,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property U_FirstName() As Object
+    Public Property U_FirstName() As Object Implements CitizenServ.Interfaces.IAitisi.U_FirstName
 
         Get
 
@@ -494,7 +494,7 @@ Public Class Aitisi
     ''' <summary>
     ''' Same rules as U_bWRequest: no Try, so a failed conversion throws, and True reads as -1.
     ''' </summary>
-    Public Property U_isCitizen() As Object
+    Public Property U_isCitizen() As Object Implements CitizenServ.Interfaces.IAitisi.U_isCitizen
 
         Get
 
@@ -509,7 +509,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property U_LastName() As Object
+    Public Property U_LastName() As Object Implements CitizenServ.Interfaces.IAitisi.U_LastName
 
         Get
 
@@ -528,7 +528,7 @@ Public Class Aitisi
     ''' This is the department of the responsible staff member (T7 reached through T6), not the
     ''' request's own department; compare Aitisi_WDeptName.
     ''' </summary>
-    Public Property WDeptName() As Object
+    Public Property WDeptName() As Object Implements CitizenServ.Interfaces.IAitisi.WDeptName
 
         Get
 
@@ -543,7 +543,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property WRespID() As Object
+    Public Property WRespID() As Object Implements CitizenServ.Interfaces.IAitisi.WRespID
 
         Get
 
@@ -562,7 +562,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property WRespName() As Object
+    Public Property WRespName() As Object Implements CitizenServ.Interfaces.IAitisi.WRespName
 
         Get
 
@@ -577,7 +577,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property WRespTel() As Object
+    Public Property WRespTel() As Object Implements CitizenServ.Interfaces.IAitisi.WRespTel
 
         Get
 
@@ -592,7 +592,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property WStatusName() As Object
+    Public Property WStatusName() As Object Implements CitizenServ.Interfaces.IAitisi.WStatusName
 
         Get
 
@@ -611,7 +611,7 @@ Public Class Aitisi
     ''' Matched against Link_PortalMembers.EDUserID in Select_Statement, and that join supplies all
     ''' the U_ fields.
     ''' </summary>
-    Public Property WUserID() As Object
+    Public Property WUserID() As Object Implements CitizenServ.Interfaces.IAitisi.WUserID
 
         Get
 
@@ -634,7 +634,7 @@ Public Class Aitisi
     ''' Select_Statement reads this from Aitisi_Eidos (T3), so it follows the request type given by
     ''' AEidosID. ACatDescr is then reached through it (T4).
     ''' </summary>
-    Public Property ACatID() As Object
+    Public Property ACatID() As Object Implements CitizenServ.Interfaces.IAitisi.ACatID
 
         Get
 
@@ -653,7 +653,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property ReceiveSource_ID() As Object
+    Public Property ReceiveSource_ID() As Object Implements CitizenServ.Interfaces.IAitisi.ReceiveSource_ID
 
         Get
 
@@ -672,7 +672,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property RS_Descr() As Object
+    Public Property RS_Descr() As Object Implements CitizenServ.Interfaces.IAitisi.RS_Descr
 
         Get
 
@@ -687,7 +687,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property U_EMail() As Object
+    Public Property U_EMail() As Object Implements CitizenServ.Interfaces.IAitisi.U_EMail
 
         Get
 
@@ -702,7 +702,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property WRespEmail() As Object
+    Public Property WRespEmail() As Object Implements CitizenServ.Interfaces.IAitisi.WRespEmail
 
         Get
 
@@ -717,7 +717,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property AStartDate() As Object
+    Public Property AStartDate() As Object Implements CitizenServ.Interfaces.IAitisi.AStartDate
 
         Get
 
@@ -736,7 +736,7 @@ Public Class Aitisi
         End Set
     End Property
 
-    Public Property U_DateIn() As Object
+    Public Property U_DateIn() As Object Implements CitizenServ.Interfaces.IAitisi.U_DateIn
 
         Get
 
@@ -755,7 +755,7 @@ Public Class Aitisi
         End Set
     End Property
 
-	Public Property F_Descr() As Object
+	Public Property F_Descr() As Object Implements CitizenServ.Interfaces.IAitisi.F_Descr
 
 		Get
 
@@ -770,7 +770,7 @@ Public Class Aitisi
 		End Set
 	End Property
 
-	Public Property F_ID() As Object
+	Public Property F_ID() As Object Implements CitizenServ.Interfaces.IAitisi.F_ID
 
 		Get
 
@@ -789,7 +789,7 @@ Public Class Aitisi
 		End Set
 	End Property
 
-	Public Property SF_Descr() As Object
+	Public Property SF_Descr() As Object Implements CitizenServ.Interfaces.IAitisi.SF_Descr
 
 		Get
 
@@ -804,7 +804,7 @@ Public Class Aitisi
 		End Set
 	End Property
 
-	Public Property SF_ID() As Object
+	Public Property SF_ID() As Object Implements CitizenServ.Interfaces.IAitisi.SF_ID
 
 		Get
 
@@ -824,7 +824,7 @@ Public Class Aitisi
 	End Property
 
 
-	Public Property AA_Arxeiou() As Object
+	Public Property AA_Arxeiou() As Object Implements CitizenServ.Interfaces.IAitisi.AA_Arxeiou
 
 		Get
 
@@ -847,7 +847,7 @@ Public Class Aitisi
 	''' Named from the request's own WDeptID (T12), so it can differ from WDeptName when the staff
 	''' member belongs to another department.
 	''' </summary>
-	Public Property Aitisi_WDeptName() As Object
+	Public Property Aitisi_WDeptName() As Object Implements CitizenServ.Interfaces.IAitisi.Aitisi_WDeptName
 
 		Get
 
@@ -867,7 +867,7 @@ Public Class Aitisi
 ''' The request's own department ID. WDeptName is not looked up from this value; Aitisi_WDeptName
 ''' is.
 ''' </summary>
-Public Property WDeptID() As Object
+Public Property WDeptID() As Object Implements CitizenServ.Interfaces.IAitisi.WDeptID
 
 		Get
 

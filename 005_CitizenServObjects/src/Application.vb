@@ -46,7 +46,7 @@ Imports CitizenServ.Interfaces
     ''' True only for Nothing. The setter stores a DBNull as is, so this returns False for it
     ''' and the getter then attempts the cast.
     ''' </summary>
-    Public ReadOnly Property AppID_IsNull() As Boolean
+    Public ReadOnly Property AppID_IsNull() As Boolean Implements IApplication.AppID_IsNull
         Get
             Return f_AppID Is Nothing
         End Get
@@ -65,7 +65,7 @@ Imports CitizenServ.Interfaces
             f_AppID = Value
         End Set
     End Property
-    Public ReadOnly Property AppName_IsNull() As Boolean
+    Public ReadOnly Property AppName_IsNull() As Boolean Implements IApplication.AppName_IsNull
         Get
             Return f_AppName Is Nothing
         End Get
@@ -82,7 +82,7 @@ Imports CitizenServ.Interfaces
             f_AppName = Value
         End Set
     End Property
-    Public ReadOnly Property AppText_IsNull() As Boolean
+    Public ReadOnly Property AppText_IsNull() As Boolean Implements IApplication.AppText_IsNull
         Get
             Return f_AppText Is Nothing
         End Get
@@ -99,7 +99,7 @@ Imports CitizenServ.Interfaces
             f_AppText = Value
         End Set
     End Property
-    Public ReadOnly Property AppVer_IsNull() As Boolean
+    Public ReadOnly Property AppVer_IsNull() As Boolean Implements IApplication.AppVer_IsNull
         Get
             Return f_AppVer Is Nothing
         End Get
@@ -116,7 +116,7 @@ Imports CitizenServ.Interfaces
             f_AppVer = Value
         End Set
     End Property
-    Public ReadOnly Property AppDate_IsNull() As Boolean
+    Public ReadOnly Property AppDate_IsNull() As Boolean Implements IApplication.AppDate_IsNull
         Get
             Return f_AppDate Is Nothing
         End Get
@@ -139,7 +139,7 @@ Imports CitizenServ.Interfaces
             End If
         End Set
     End Property
-    Public ReadOnly Property IsActive_IsNull() As Boolean
+    Public ReadOnly Property IsActive_IsNull() As Boolean Implements IApplication.IsActive_IsNull
         Get
             Return f_IsActive Is Nothing
         End Get

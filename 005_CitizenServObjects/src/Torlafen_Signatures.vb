@@ -35,7 +35,7 @@ Imports CitizenServ.Interfaces
     ''' Unlike the other records, this fragment is named SQL_Script. The caller supplies SELECT.
     ''' </summary>
     Public Shared SQL_Script As String = " S_ID, S_Title, S_Text, S_Def from Torlafen_Signatures "
-    Public Property S_ID() As Object
+    Public Property S_ID() As Object Implements ITorlafen_Signatures.S_ID
         Get
             If f_S_ID Is Nothing Then
                 Return Nothing
@@ -53,7 +53,7 @@ Imports CitizenServ.Interfaces
             f_S_ID = Value
         End Set
     End Property
-    Public Property S_Title() As Object
+    Public Property S_Title() As Object Implements ITorlafen_Signatures.S_Title
         Get
             If f_S_Title Is Nothing Then
                 Return Nothing
@@ -69,7 +69,7 @@ Imports CitizenServ.Interfaces
             f_S_Title = Value
         End Set
     End Property
-    Public Property S_Text() As Object
+    Public Property S_Text() As Object Implements ITorlafen_Signatures.S_Text
         Get
             If f_S_Text Is Nothing Then
                 Return Nothing
@@ -85,7 +85,7 @@ Imports CitizenServ.Interfaces
             f_S_Text = Value
         End Set
     End Property
-    Public Property S_Def() As Object
+    Public Property S_Def() As Object Implements ITorlafen_Signatures.S_Def
         Get
             If f_S_Def Is Nothing Then
                 Return Nothing

@@ -19,7 +19,7 @@ Public Class WorkType
 "from WorkType as T1 " + _
 "left outer join WDept as T2 on T1.WDeptID = T2.WDeptID "
 
-	Public Property WDaysToComplete() As Object
+	Public Property WDaysToComplete() As Object Implements IWorkType.WDaysToComplete
 		Get
 			' The setter stores any value unchecked and conversion happens on each read. A value
 			' CInt cannot convert, such as DBNull, a non-numeric string or one past the Int32
@@ -39,7 +39,7 @@ Public Class WorkType
 		End Set
     End Property
 
-    Public Property WDeptID() As Object
+    Public Property WDeptID() As Object Implements IWorkType.WDeptID
         Get
             Try
                 If (f_WDeptID Is Nothing) Then
@@ -56,7 +56,7 @@ Public Class WorkType
         End Set
     End Property
 
-    Public Property WDeptName() As Object
+    Public Property WDeptName() As Object Implements IWorkType.WDeptName
         Get
             ' Unlike the integer getters, a value CStr cannot convert raises here rather than
             ' reading as Nothing.
@@ -71,7 +71,7 @@ Public Class WorkType
         End Set
     End Property
 
-    Public Property WTypeID() As Object
+    Public Property WTypeID() As Object Implements IWorkType.WTypeID
         Get
             Try
                 If (f_WTypeID Is Nothing) Then
@@ -88,7 +88,7 @@ Public Class WorkType
         End Set
     End Property
 
-    Public Property WTypeName() As Object
+    Public Property WTypeName() As Object Implements IWorkType.WTypeName
         Get
             If (f_WTypeName Is Nothing) Then
                 Return Nothing
@@ -163,7 +163,7 @@ Public Class WResponsible
 "outer join WDept as T2 on T1.WDeptID = T2.WDeptID left outer " + _
 "join WResponsible as T3 on T2.WRespID = T3.WRespID "
 
-	Public Property WDeptID() As Object
+	Public Property WDeptID() As Object Implements IWResponsible.WDeptID
 		Get
 			Try
 				If (f_WDeptID Is Nothing) Then
@@ -181,7 +181,7 @@ Public Class WResponsible
 	End Property
 
 
-	Public Property WDeptName() As Object
+	Public Property WDeptName() As Object Implements IWResponsible.WDeptName
 		Get
             If (f_WDeptName Is Nothing) Then
                 Return Nothing
@@ -194,7 +194,7 @@ Public Class WResponsible
 		End Set
 	End Property
 
-	Public Property WRespName_Dept() As Object
+	Public Property WRespName_Dept() As Object Implements IWResponsible.WRespName_Dept
 		Get
             If (f_WRespName_Dept Is Nothing) Then
                 Return Nothing
@@ -207,7 +207,7 @@ Public Class WResponsible
 		End Set
 	End Property
 
-    Public Property WRespID() As Object
+    Public Property WRespID() As Object Implements IWResponsible.WRespID
 		Get
 			Try
                 If (f_WRespID Is Nothing) Then
@@ -225,7 +225,7 @@ Public Class WResponsible
 	End Property
 
 
-    Public Property WRespName() As Object
+    Public Property WRespName() As Object Implements IWResponsible.WRespName
 		Get
             If (f_WRespName Is Nothing) Then
                 Return Nothing
@@ -239,7 +239,7 @@ Public Class WResponsible
 	End Property
 
 
-    Public Property WRespTel() As Object
+    Public Property WRespTel() As Object Implements IWResponsible.WRespTel
 		Get
             If (f_WRespTel Is Nothing) Then
                 Return Nothing
@@ -253,7 +253,7 @@ Public Class WResponsible
 	End Property
 
 
-    Public Property WRespText() As Object
+    Public Property WRespText() As Object Implements IWResponsible.WRespText
 		Get
             If (f_WRespText Is Nothing) Then
                 Return Nothing
@@ -267,7 +267,7 @@ Public Class WResponsible
 	End Property
 
 
-	Public Property WRespEmail() As Object
+	Public Property WRespEmail() As Object Implements IWResponsible.WRespEmail
 		Get
 			If (f_WRespEmail Is Nothing) Then
 				Return Nothing

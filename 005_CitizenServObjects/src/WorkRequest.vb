@@ -124,7 +124,7 @@ Private f_WorkRequest_DeptName As Object
 ''' raises the exception to the caller instead of returning Nothing. Numbers become their text form,
 ''' so 42 reads back as "42".
 ''' </summary>
-Public Property [U_FirstName]() As Object
+Public Property [U_FirstName]() As Object Implements IWorkRequest.U_FirstName
 Get
     If f_U_FirstName Is Nothing Then
         Return Nothing
@@ -143,7 +143,7 @@ End Property
 ''' string or "abc" all read the same as an unset field. Convertible values follow Visual Basic
 ''' rules: "7" reads as 7, and 2.5 reads as 2, since fractions round to the nearest even integer.
 ''' </summary>
-Public Property [U_bWRequest]() As Object
+Public Property [U_bWRequest]() As Object Implements IWorkRequest.U_bWRequest
 Get
     Try
         If f_U_bWRequest Is Nothing Then
@@ -161,7 +161,7 @@ Set(ByVal newValue As Object)
     f_U_bWRequest = newValue
 End Set
 End Property
-Public Property [U_isCitizen]() As Object
+Public Property [U_isCitizen]() As Object Implements IWorkRequest.U_isCitizen
 Get
     Try
         If f_U_isCitizen Is Nothing Then
@@ -177,7 +177,7 @@ Set(ByVal newValue As Object)
     f_U_isCitizen = newValue
 End Set
 End Property
-Public Property [U_LastName]() As Object
+Public Property [U_LastName]() As Object Implements IWorkRequest.U_LastName
 Get
     If f_U_LastName Is Nothing Then
         Return Nothing
@@ -194,7 +194,7 @@ End Property
 ''' date format, so the same text can read as a different date, or as Nothing, on a machine with
 ''' other regional settings.
 ''' </summary>
-Public Property [WActualEndDate]() As Object
+Public Property [WActualEndDate]() As Object Implements IWorkRequest.WActualEndDate
 Get
     Try
         If f_WActualEndDate Is Nothing Then
@@ -210,7 +210,7 @@ Set(ByVal newValue As Object)
     f_WActualEndDate = newValue
 End Set
 End Property
-Public Property [WAddr_City]() As Object
+Public Property [WAddr_City]() As Object Implements IWorkRequest.WAddr_City
 Get
     If f_WAddr_City Is Nothing Then
         Return Nothing
@@ -222,7 +222,7 @@ Set(ByVal newValue As Object)
     f_WAddr_City = newValue
 End Set
 End Property
-Public Property [WAddr_Country]() As Object
+Public Property [WAddr_Country]() As Object Implements IWorkRequest.WAddr_Country
 Get
     If f_WAddr_Country Is Nothing Then
         Return Nothing
@@ -234,7 +234,7 @@ Set(ByVal newValue As Object)
     f_WAddr_Country = newValue
 End Set
 End Property
-Public Property [WAddr_No]() As Object
+Public Property [WAddr_No]() As Object Implements IWorkRequest.WAddr_No
 Get
     If f_WAddr_No Is Nothing Then
         Return Nothing
@@ -246,7 +246,7 @@ Set(ByVal newValue As Object)
     f_WAddr_No = newValue
 End Set
 End Property
-Public Property [WAddr_Nomos]() As Object
+Public Property [WAddr_Nomos]() As Object Implements IWorkRequest.WAddr_Nomos
 Get
     If f_WAddr_Nomos Is Nothing Then
         Return Nothing
@@ -258,7 +258,7 @@ Set(ByVal newValue As Object)
     f_WAddr_Nomos = newValue
 End Set
 End Property
-Public Property [WAddr_TK]() As Object
+Public Property [WAddr_TK]() As Object Implements IWorkRequest.WAddr_TK
 Get
     If f_WAddr_TK Is Nothing Then
         Return Nothing
@@ -270,7 +270,7 @@ Set(ByVal newValue As Object)
     f_WAddr_TK = newValue
 End Set
 End Property
-Public Property [WAddress]() As Object
+Public Property [WAddress]() As Object Implements IWorkRequest.WAddress
 Get
     If f_WAddress Is Nothing Then
         Return Nothing
@@ -282,7 +282,7 @@ Set(ByVal newValue As Object)
     f_WAddress = newValue
 End Set
 End Property
-Public Property [WComment]() As Object
+Public Property [WComment]() As Object Implements IWorkRequest.WComment
 Get
     If f_WComment Is Nothing Then
         Return Nothing
@@ -294,7 +294,7 @@ Set(ByVal newValue As Object)
     f_WComment = newValue
 End Set
 End Property
-Public Property [WCommentInt]() As Object
+Public Property [WCommentInt]() As Object Implements IWorkRequest.WCommentInt
 Get
     If f_WCommentInt Is Nothing Then
         Return Nothing
@@ -306,7 +306,7 @@ Set(ByVal newValue As Object)
     f_WCommentInt = newValue
 End Set
 End Property
-Public Property [WDateIn]() As Object
+Public Property [WDateIn]() As Object Implements IWorkRequest.WDateIn
 Get
     Try
         If f_WDateIn Is Nothing Then
@@ -322,7 +322,7 @@ Set(ByVal newValue As Object)
     f_WDateIn = newValue
 End Set
 End Property
-Public Property [WDateReceived]() As Object
+Public Property [WDateReceived]() As Object Implements IWorkRequest.WDateReceived
 Get
     Try
         If f_WDateReceived Is Nothing Then
@@ -338,7 +338,7 @@ Set(ByVal newValue As Object)
     f_WDateReceived = newValue
 End Set
 End Property
-Public Property [WDeptName]() As Object
+Public Property [WDeptName]() As Object Implements IWorkRequest.WDeptName
 Get
     If f_WDeptName Is Nothing Then
         Return Nothing
@@ -354,7 +354,7 @@ End Property
 ''' Coordinates are kept and returned as text, not numbers. Any numeric parsing, and the choice of
 ''' decimal separator, is left to the caller.
 ''' </summary>
-Public Property [WLatitude]() As Object
+Public Property [WLatitude]() As Object Implements IWorkRequest.WLatitude
 Get
     If f_WLatitude Is Nothing Then
         Return Nothing
@@ -366,7 +366,7 @@ Set(ByVal newValue As Object)
     f_WLatitude = newValue
 End Set
 End Property
-Public Property [WLongtitude]() As Object
+Public Property [WLongtitude]() As Object Implements IWorkRequest.WLongtitude
 Get
     If f_WLongtitude Is Nothing Then
         Return Nothing
@@ -382,7 +382,7 @@ End Property
 ''' The key reads as Nothing both when unset and when the stored value is not a whole number, so
 ''' Nothing here does not by itself show that the record was never saved.
 ''' </summary>
-Public Property [WorkID]() As Object
+Public Property [WorkID]() As Object Implements IWorkRequest.WorkID
 Get
     Try
         If f_WorkID Is Nothing Then
@@ -398,7 +398,7 @@ Set(ByVal newValue As Object)
     f_WorkID = newValue
 End Set
 End Property
-Public Property [WProjectEndDate]() As Object
+Public Property [WProjectEndDate]() As Object Implements IWorkRequest.WProjectEndDate
 Get
     Try
         If f_WProjectEndDate Is Nothing Then
@@ -414,7 +414,7 @@ Set(ByVal newValue As Object)
     f_WProjectEndDate = newValue
 End Set
 End Property
-Public Property [WProtok]() As Object
+Public Property [WProtok]() As Object Implements IWorkRequest.WProtok
 Get
     Try
         If f_WProtok Is Nothing Then
@@ -430,7 +430,7 @@ Set(ByVal newValue As Object)
     f_WProtok = newValue
 End Set
 End Property
-Public Property [WRespID]() As Object
+Public Property [WRespID]() As Object Implements IWorkRequest.WRespID
 Get
     Try
         If f_WRespID Is Nothing Then
@@ -446,7 +446,7 @@ Set(ByVal newValue As Object)
     f_WRespID = newValue
 End Set
 End Property
-Public Property [WRespName]() As Object
+Public Property [WRespName]() As Object Implements IWorkRequest.WRespName
 Get
     If f_WRespName Is Nothing Then
         Return Nothing
@@ -458,7 +458,7 @@ Set(ByVal newValue As Object)
     f_WRespName = newValue
 End Set
 End Property
-Public Property [WRespTel]() As Object
+Public Property [WRespTel]() As Object Implements IWorkRequest.WRespTel
 Get
     If f_WRespTel Is Nothing Then
         Return Nothing
@@ -470,7 +470,7 @@ Set(ByVal newValue As Object)
     f_WRespTel = newValue
 End Set
 End Property
-Public Property [WSourceID]() As Object
+Public Property [WSourceID]() As Object Implements IWorkRequest.WSourceID
 Get
     Try
         If f_WSourceID Is Nothing Then
@@ -486,7 +486,7 @@ Set(ByVal newValue As Object)
     f_WSourceID = newValue
 End Set
 End Property
-Public Property [WSourceName]() As Object
+Public Property [WSourceName]() As Object Implements IWorkRequest.WSourceName
 Get
     If f_WSourceName Is Nothing Then
         Return Nothing
@@ -498,7 +498,7 @@ Set(ByVal newValue As Object)
     f_WSourceName = newValue
 End Set
 End Property
-Public Property [WStartDate]() As Object
+Public Property [WStartDate]() As Object Implements IWorkRequest.WStartDate
 Get
     Try
         If f_WStartDate Is Nothing Then
@@ -514,7 +514,7 @@ Set(ByVal newValue As Object)
     f_WStartDate = newValue
 End Set
 End Property
-Public Property [WStatusID]() As Object
+Public Property [WStatusID]() As Object Implements IWorkRequest.WStatusID
 Get
     Try
         If f_WStatusID Is Nothing Then
@@ -530,7 +530,7 @@ Set(ByVal newValue As Object)
     f_WStatusID = newValue
 End Set
 End Property
-Public Property [WStatusName]() As Object
+Public Property [WStatusName]() As Object Implements IWorkRequest.WStatusName
 Get
     If f_WStatusName Is Nothing Then
         Return Nothing
@@ -542,7 +542,7 @@ Set(ByVal newValue As Object)
     f_WStatusName = newValue
 End Set
 End Property
-Public Property [WText]() As Object
+Public Property [WText]() As Object Implements IWorkRequest.WText
 Get
     If f_WText Is Nothing Then
         Return Nothing
@@ -554,7 +554,7 @@ Set(ByVal newValue As Object)
     f_WText = newValue
 End Set
 End Property
-Public Property [WTitle]() As Object
+Public Property [WTitle]() As Object Implements IWorkRequest.WTitle
 Get
     If f_WTitle Is Nothing Then
         Return Nothing
@@ -566,7 +566,7 @@ Set(ByVal newValue As Object)
     f_WTitle = newValue
 End Set
 End Property
-Public Property [WTypeID]() As Object
+Public Property [WTypeID]() As Object Implements IWorkRequest.WTypeID
 Get
     Try
         If f_WTypeID Is Nothing Then
@@ -582,7 +582,7 @@ Set(ByVal newValue As Object)
     f_WTypeID = newValue
 End Set
 End Property
-Public Property [WTypeName]() As Object
+Public Property [WTypeName]() As Object Implements IWorkRequest.WTypeName
 Get
     If f_WTypeName Is Nothing Then
         Return Nothing
@@ -594,7 +594,7 @@ Set(ByVal newValue As Object)
     f_WTypeName = newValue
 End Set
 End Property
-Public Property [WUserID]() As Object
+Public Property [WUserID]() As Object Implements IWorkRequest.WUserID
 Get
     Try
         If f_WUserID Is Nothing Then
@@ -610,7 +610,7 @@ Set(ByVal newValue As Object)
     f_WUserID = newValue
 End Set
 End Property
-Public Property [U_EMail]() As Object
+Public Property [U_EMail]() As Object Implements IWorkRequest.U_EMail
 Get
     If f_U_EMail Is Nothing Then
         Return Nothing
@@ -622,7 +622,7 @@ Set(ByVal newValue As Object)
     f_U_EMail = newValue
 End Set
 End Property
-Public Property [WRespEmail]() As Object
+Public Property [WRespEmail]() As Object Implements IWorkRequest.WRespEmail
 Get
     If f_WRespEmail Is Nothing Then
         Return Nothing
@@ -634,7 +634,7 @@ Set(ByVal newValue As Object)
     f_WRespEmail = newValue
 End Set
 End Property
-Public Property [ReceiveSource_ID]() As Object
+Public Property [ReceiveSource_ID]() As Object Implements IWorkRequest.ReceiveSource_ID
 Get
     Try
         If f_ReceiveSource_ID Is Nothing Then
@@ -650,7 +650,7 @@ Set(ByVal newValue As Object)
     f_ReceiveSource_ID = newValue
 End Set
 End Property
-Public Property [RS_Descr]() As Object
+Public Property [RS_Descr]() As Object Implements IWorkRequest.RS_Descr
 Get
     If f_RS_Descr Is Nothing Then
         Return Nothing
@@ -662,7 +662,7 @@ Set(ByVal newValue As Object)
     f_RS_Descr = newValue
 End Set
 End Property
-Public Property [U_DateIn]() As Object
+Public Property [U_DateIn]() As Object Implements IWorkRequest.U_DateIn
 Get
     Try
         If f_U_DateIn Is Nothing Then
@@ -678,7 +678,7 @@ Set(ByVal newValue As Object)
     f_U_DateIn = newValue
 End Set
 End Property
-Public Property [F_ID]() As Object
+Public Property [F_ID]() As Object Implements IWorkRequest.F_ID
 Get
     Try
         If f_F_ID Is Nothing Then
@@ -694,7 +694,7 @@ Set(ByVal newValue As Object)
     f_F_ID = newValue
 End Set
 End Property
-Public Property [SF_Descr]() As Object
+Public Property [SF_Descr]() As Object Implements IWorkRequest.SF_Descr
 Get
     If f_SF_Descr Is Nothing Then
         Return Nothing
@@ -706,7 +706,7 @@ Set(ByVal newValue As Object)
     f_SF_Descr = newValue
 End Set
 End Property
-Public Property [F_Descr]() As Object
+Public Property [F_Descr]() As Object Implements IWorkRequest.F_Descr
 Get
     If f_F_Descr Is Nothing Then
         Return Nothing
@@ -718,7 +718,7 @@ Set(ByVal newValue As Object)
     f_F_Descr = newValue
 End Set
 End Property
-Public Property [SF_ID]() As Object
+Public Property [SF_ID]() As Object Implements IWorkRequest.SF_ID
 Get
     Try
         If f_SF_ID Is Nothing Then
@@ -734,7 +734,7 @@ Set(ByVal newValue As Object)
     f_SF_ID = newValue
 End Set
 End Property
-Public Property [AA_Arxeiou]() As Object
+Public Property [AA_Arxeiou]() As Object Implements IWorkRequest.AA_Arxeiou
 Get
     Try
         If f_AA_Arxeiou Is Nothing Then
@@ -750,7 +750,7 @@ Set(ByVal newValue As Object)
     f_AA_Arxeiou = newValue
 End Set
 End Property
-Public Property [WArea]() As Object
+Public Property [WArea]() As Object Implements IWorkRequest.WArea
 Get
     If f_WArea Is Nothing Then
         Return Nothing
@@ -762,7 +762,7 @@ Set(ByVal newValue As Object)
     f_WArea = newValue
 End Set
 End Property
-Public Property [WDeptID]() As Object
+Public Property [WDeptID]() As Object Implements IWorkRequest.WDeptID
 Get
     Try
         If f_WDeptID Is Nothing Then
@@ -778,7 +778,7 @@ Set(ByVal newValue As Object)
     f_WDeptID = newValue
 End Set
 End Property
-Public Property [WorkRequest_DeptName]() As Object
+Public Property [WorkRequest_DeptName]() As Object Implements IWorkRequest.WorkRequest_DeptName
 Get
     If f_WorkRequest_DeptName Is Nothing Then
         Return Nothing

@@ -75,6 +75,11 @@ namespace CitizenServ.Interfaces.My.Resources
 }
 namespace CitizenServ.Interfaces.My
 {
+	[GeneratedCode("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "8.0.0.0")]
+	internal sealed class MySettings : System.Configuration.ApplicationSettingsBase
+	{
+		internal static MySettings Default { get; } = (MySettings)Synchronized(new MySettings());
+	}
 	[DebuggerNonUserCode]
 	[HideModuleName]
 	[StandardModule]
@@ -204,6 +209,8 @@ namespace CitizenServ.Interfaces
 {
     public interface ITorlafen_Argies
     {
+        string Item(int i);
+        string Value(int i);
         object Arg_Date { get; set; }
         object Arg_Descr { get; set; }
     }
@@ -222,6 +229,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IAppUser
     {
+        string Item(int i);
+        string Value(int i);
         bool UserID_IsNull { get; }
         object UserID { get; set; }
         bool UserPass_IsNull { get; }
@@ -240,6 +249,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IApplication
     {
+        string Item(int i);
+        string Value(int i);
         bool AppID_IsNull { get; }
         object AppID { get; set; }
         bool AppName_IsNull { get; }
@@ -296,6 +307,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IFolder
     {
+        string Item(int i);
+        string Value(int i);
         object F_ID { get; set; }
         object F_Descr { get; set; }
     }
@@ -304,6 +317,8 @@ namespace CitizenServ.Interfaces
 {
     public interface INomarxia
     {
+        string Item(int i);
+        string Value(int i);
         bool NomarxID_IsNull { get; }
         object NomarxID { get; set; }
         bool NomarxDescr_IsNull { get; }
@@ -318,6 +333,8 @@ namespace CitizenServ.Interfaces
 {
     public interface INomos
     {
+        string Item(int i);
+        string Value(int i);
         bool NomosID_IsNull { get; }
         object NomosID { get; set; }
         bool NomosDescr_IsNull { get; }
@@ -442,6 +459,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IReportParameter
     {
+        string Item(int i);
+        string Value(int i);
         bool ParameterID_IsNull { get; }
         object ParameterID { get; set; }
         bool ReportID_IsNull { get; }
@@ -462,6 +481,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IRole
     {
+        string Item(int i);
+        string Value(int i);
         bool RoleID_IsNull { get; }
         object RoleID { get; set; }
         bool RoleDescr_IsNull { get; }
@@ -476,6 +497,8 @@ namespace CitizenServ.Interfaces
 {
     public interface ISubFolder
     {
+        string Item(int i);
+        string Value(int i);
         object SF_ID { get; set; }
         object SF_Descr { get; set; }
         object F_ID { get; set; }
@@ -494,6 +517,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IUserRight
     {
+        string Item(int i);
+        string Value(int i);
         bool RoleID_IsNull { get; }
         object RoleID { get; set; }
         bool ActionID_IsNull { get; }
@@ -512,6 +537,8 @@ namespace CitizenServ.Interfaces
 {
     public interface IUserRole
     {
+        string Item(int i);
+        string Value(int i);
         bool UserID_IsNull { get; }
         object UserID { get; set; }
         bool RoleID_IsNull { get; }
