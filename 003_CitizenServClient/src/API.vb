@@ -19,6 +19,28 @@ Public Class API
         tagHelp
     End Enum
 
+    ''' <summary>
+    ''' The rights the forms test with HasAction: Torlafen_Action numbers.
+    ''' </summary>
+    Public Enum Actions
+        DeleteRecord = 0
+        Delete_Record = 0
+        Delete = 0
+        Delete_Dhmoi = 0
+        NewRecord = 5
+        New_Record = 5
+        [New] = 5
+        Add_Aitisi_Paralavi = 5
+        EditRecord = 6
+        Edit_Record = 6
+        Edit = 6
+        Modify_Aitisi_Paralavi = 6
+    End Enum
+
+    Public Enum Citizen_Actions
+        User_Settings = 1
+    End Enum
+
     Public Shared ConnectionMode As String = "DATABASE"
     Public Shared UserID As Integer = -1
     Public Shared UserActions As ActionCollection

@@ -28,6 +28,17 @@ Public Class frm_Main
         AddHandler Me.Load, AddressOf frm_Main_Load
     End Sub
 
+    ''' <summary>
+    ''' Logs the user in before the window is used; the program ends when that fails.
+    ''' </summary>
+    Private Sub frm_Main_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        CitizenServ.DAL.Globals.SetConString(CitizenServ.DAL.Globals.Decrypt_Constring("" & System.Configuration.ConfigurationManager.AppSettings("ConString")))
+        If Not LoginUser() Then
+            Application.Exit()
+            Exit Sub
+        End If
+    End Sub
+
 #Region "Close Click"
 
     Private Sub mnu_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Exit.Click

@@ -62,15 +62,15 @@ Public Class frm_SearchAitisi_Categ
     ''' The delete menu item is added on each call, so this must run only once, from Load.
     ''' </summary>
     Private Sub Read_Actions()
-        If API.HasAction(ActionsEnum.ALLOW_ALL) Then
+        If API.HasAction(Actions.Delete) Then
             mnu_Delete.MenuItems.Add("Διαγραφή εγγραφών", AddressOf Mass_Del)
         End If
-        If API.HasAction(ActionsEnum.WRITE_DATA) Then
+        If API.HasAction(Actions.[New]) Then
             ToolBarButton1.Enabled = True
         Else
             ToolBarButton1.Enabled = False
         End If
-        If API.HasAction(ActionsEnum.DELETE_DATA) Then
+        If API.HasAction(Actions.Edit) Then
             ToolBarButton2.Enabled = True
         Else
             ToolBarButton2.Enabled = False

@@ -64,17 +64,17 @@ Partial Public Class frm_SearchAitisi_Eidos
     Private Sub Read_Actions()
         ' The delete item is added only with Delete permission; otherwise the grid's context menu
         ' stays empty.
-        If HasAction(Action.Delete) = True Then
+        If HasAction(Actions.Delete) = True Then
             Me.mnu_Delete.MenuItems.Add("Διαγραφή εγγραφών", New System.EventHandler(AddressOf Mass_Del))
         End If
 
-        If HasAction(Action.Go_ToEdit) = True Then
+        If HasAction(Actions.[New]) = True Then
             Me.ToolBarButton1.Enabled = True
         Else
             Me.ToolBarButton1.Enabled = False
         End If
 
-        If HasAction(Action.Edit) = True Then
+        If HasAction(Actions.Edit) = True Then
             Me.ToolBarButton2.Enabled = True
         Else
             Me.ToolBarButton2.Enabled = False

@@ -67,19 +67,19 @@ Public Class frm_SearchSubFolder
 
     End Sub
     Private Sub Read_Actions()
-        If HasAction(ActionType.Delete) Then
+        If HasAction(Actions.Delete) Then
             ' The context menu gets its delete item only with the Delete right. Without it the
             ' menu stays empty.
             mnu_Delete.MenuItems.Add("Διαγραφή εγγραφών", AddressOf Mass_Del)
         End If
 
-        If HasAction(ActionType.[New]) Then
+        If HasAction(Actions.[New]) Then
             ToolBarButton1.Enabled = True
         Else
             ToolBarButton1.Enabled = False
         End If
 
-        If HasAction(ActionType.edit) Then
+        If HasAction(Actions.Edit) Then
             ToolBarButton2.Enabled = True
         Else
             ToolBarButton2.Enabled = False
