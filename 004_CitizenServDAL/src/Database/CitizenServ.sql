@@ -1,0 +1,130 @@
+-- CitizenServ: schema and first-start rows of the program's main database (T-SQL).
+CREATE TABLE Torlafen_App (AppID int PRIMARY KEY, AppName nvarchar(50), AppText nvarchar(max), AppVer nvarchar(20), AppDate datetime, IsActive bit);
+CREATE TABLE Torlafen_User (UserID int IDENTITY(1,1) PRIMARY KEY, UserPass nvarchar(50), UserName nvarchar(50), UserFullName nvarchar(50), UserPassNT nvarchar(50), UserNameNT nvarchar(50));
+CREATE TABLE Torlafen_Role (RoleID int IDENTITY(1,1) PRIMARY KEY, RoleDescr nvarchar(50), AppID int);
+CREATE TABLE Torlafen_UserRole (UserID int, RoleID int);
+CREATE TABLE Torlafen_Action (ActionID int PRIMARY KEY, ActionDescr nvarchar(250), AppID int, ActionDateIn datetime);
+CREATE TABLE Torlafen_UserRight (RoleID int, ActionID int);
+CREATE TABLE Torlafen_AuditLog (AL_ID int IDENTITY(1,1) PRIMARY KEY, AL_AppID int, AL_UserID int, AL_PC_Name nvarchar(255), AL_Action nvarchar(10), AL_Table nvarchar(255), AL_Data_Curr varbinary(max), AL_Rec_ID nvarchar(50), AL_DateIn datetime);
+CREATE TABLE Torlafen_Pic (Pic_ID int IDENTITY(1,1) PRIMARY KEY, RecID int, TableName nvarchar(255), Descr nvarchar(255), BinFile varbinary(max), DateIn datetime, File_Type nvarchar(10), File_Path nvarchar(255));
+CREATE TABLE Torlafen_Reports (ReportID int IDENTITY(1,1) PRIMARY KEY, ReportTitle nvarchar(100), SQLQuery nvarchar(max), ReportType nvarchar(100), Sequence int, ReportFileName nvarchar(50), ReportCategory nvarchar(50), Tag_Name nvarchar(50), Changed bit);
+CREATE TABLE Torlafen_Report_Parameters (ParameterID int IDENTITY(1,1) PRIMARY KEY, ReportID int, Caption nvarchar(100), Name nvarchar(100), ParameterType nvarchar(100), SQLQuery nvarchar(max), Sequence int);
+CREATE TABLE Torlafen_DefaultValues (DefValID int IDENTITY(1,1) PRIMARY KEY, AppID int, DefValueName nvarchar(255), DefValue nvarchar(255));
+CREATE TABLE Torlafen_Argies (Arg_Date datetime PRIMARY KEY, Arg_Descr varchar(50));
+CREATE TABLE Torlafen_Signatures (S_ID int IDENTITY(1,1) PRIMARY KEY, S_Title nvarchar(50), S_Text ntext, S_Def bit);
+CREATE TABLE Torlafen_Ota_Params (OTA_IsDimos bit, OTA_Text nvarchar(50), OTA_Name nvarchar(50), OTA_Name_Gen nvarchar(50), OTA_Nomarxia nvarchar(50), OTA_Perifereia nvarchar(50), OTA_DD_ID int, OTA_ID int, TorlafenKeys nvarchar(max), Icon_Dimou nvarchar(255), Do_T int, Email_Server nvarchar(255), Email_UserName nvarchar(255), Email_Passwd nvarchar(255), Email_ServerOS_Linux bit);
+CREATE TABLE Torlafen_db_Version (Serial_No nvarchar(50), Version_No nvarchar(50));
+CREATE TABLE Torlafen_eltaaddress (street nvarchar(100), [no] nvarchar(20), zip nvarchar(10), area nvarchar(100), nomos nvarchar(100), perif nvarchar(100));
+CREATE TABLE Nomos (NomosID int IDENTITY(1,1) PRIMARY KEY, NomosDescr nvarchar(50));
+CREATE TABLE Nomarxia (NomarxID int IDENTITY(1,1) PRIMARY KEY, NomarxDescr nvarchar(50), NomosID int);
+CREATE TABLE Ota (OtaID int IDENTITY(1,1) PRIMARY KEY, IsDimos bit, OtaDescr nvarchar(50), NomosID int, NomarxID int, OtaPopul int, IsSpecialLix bit, Kod_Eklog nvarchar(4));
+CREATE TABLE DD (DDID int IDENTITY(1,1) PRIMARY KEY, OtaID int, DDDescr nvarchar(50), DDXaraktir nvarchar(6), DDPopul int, DDIsEdra bit, DDIsDimos bit);
+CREATE TABLE [_Nomoi] ([Name] nvarchar(100) PRIMARY KEY);
+CREATE TABLE WorkSource (WSourceID int IDENTITY(1,1) PRIMARY KEY, WSourceName nvarchar(255));
+CREATE TABLE WorkStatus (WStatusID int IDENTITY(1,1) PRIMARY KEY, WStatusName nvarchar(255));
+CREATE TABLE ReceiveSource (RS_ID int IDENTITY(1,1) PRIMARY KEY, RS_Descr nvarchar(255));
+CREATE TABLE WDept (WDeptID int IDENTITY(1,1) PRIMARY KEY, WDeptName nvarchar(255), WDeptDescr text, WRespID int, WDeptTel nvarchar(255));
+CREATE TABLE WResponsible (WRespID int IDENTITY(1,1) PRIMARY KEY, WRespName nvarchar(255), WRespText text, WRespTel nvarchar(255), WDeptID int, WRespEmail nvarchar(255));
+CREATE TABLE WorkType (WTypeID int IDENTITY(1,1) PRIMARY KEY, WTypeName nvarchar(255), WDeptID int, WDaysToComplete int);
+CREATE TABLE Folder (F_ID int IDENTITY(1,1) PRIMARY KEY, F_Descr varchar(50));
+CREATE TABLE SubFolder (SF_ID int IDENTITY(1,1) PRIMARY KEY, SF_Descr varchar(50), F_ID int);
+CREATE TABLE Aitisi_Categ (ACatID int IDENTITY(1,1) PRIMARY KEY, ACatDescr nvarchar(255), WDeptID int, ADaysToComplete int);
+CREATE TABLE Aitisi_Eidos (AEidosID int IDENTITY(1,1) PRIMARY KEY, AEidosDescr nvarchar(255), ACatID int);
+CREATE TABLE Aitisi_Paralavi (AParalaviID int IDENTITY(1,1) PRIMARY KEY, AParalaviDescr nvarchar(255), AParalaviCost nvarchar(255));
+CREATE TABLE PortalMembers (EDUserID int IDENTITY(1,1) PRIMARY KEY, U_Name nvarchar(255), U_Pass nvarchar(255), U_EMail nvarchar(255), U_FirstName nvarchar(255), U_LastName nvarchar(255), U_FatherName nvarchar(255), U_CardNum nvarchar(255), U_DateIn datetime, U_bReceiveMail bit, U_bReceiveEMail bit, U_bWRequest bit, U_IsCitizen bit, U_IsCompany bit, U_Eponymia nvarchar(255), AFM nvarchar(255), OikOfeilID nvarchar(255), OikPromithID nvarchar(255), Oik_PlateNo nvarchar(255), Dim_AA nvarchar(255), Dim_Merida nvarchar(255), WU_Tel nvarchar(255), WU_Mobile nvarchar(255), WU_Fax nvarchar(255), WU_AT nvarchar(255), AU_Address nvarchar(255), AU_TK nvarchar(255), AU_Area nvarchar(255), AU_City nvarchar(255), AU_Nomos nvarchar(255), AU_Country nvarchar(255), Enabled bit, AU_Addr_No nvarchar(255));
+CREATE TABLE WorkRequest (WorkID int IDENTITY(1,1) PRIMARY KEY, WSourceID int, WTypeID int, WStatusID int, WRespID int, WUserID int, WTitle nvarchar(255), WText text, WDateIn datetime, WDateReceived datetime, WStartDate datetime, WProjectEndDate datetime, WActualEndDate datetime, WProtok int, WAddress nvarchar(255), WArea nvarchar(255), WAddr_No nvarchar(255), WAddr_City nvarchar(255), WAddr_TK nvarchar(255), WAddr_Nomos nvarchar(255), WAddr_Country nvarchar(255), WComment text, WCommentInt text, WLongtitude nvarchar(255), WLatitude nvarchar(255), ReceiveSource_ID int, F_ID int, SF_ID int, AA_Arxeiou int, WDeptID int);
+CREATE TABLE Aitisi (AitisiID int IDENTITY(1,1) PRIMARY KEY, AParalaviID int, AEidosID int, AStatusID int, WRespID int, WUserID int, AText text, ADateIn datetime, ADateReceived datetime, AProjectEndDate datetime, AActualEndDate datetime, AProtok int, AComment text, ACommentInt text, ReceiveSource_ID int, AStartDate datetime, F_ID int, SF_ID int, AA_Arxeiou int, WDeptID int);
+GO
+CREATE VIEW Torlafen_Nomos AS SELECT * FROM Nomos;
+GO
+CREATE VIEW Torlafen_Nomarxia AS SELECT * FROM Nomarxia;
+GO
+CREATE VIEW Torlafen_Ota AS SELECT * FROM Ota;
+GO
+CREATE VIEW Torlafen_DD AS SELECT * FROM DD;
+GO
+CREATE VIEW Prot_Folder AS SELECT F_ID, F_Descr FROM Folder;
+GO
+CREATE VIEW Prot_SubFolder AS SELECT SF_ID, SF_Descr, F_ID FROM SubFolder;
+GO
+CREATE VIEW Link_PortalMembers AS SELECT EDUserID, U_EMail, U_DateIn, U_FirstName, U_LastName, Dim_Merida, Dim_AA, U_IsCitizen, U_bWRequest FROM PortalMembers;
+GO
+CREATE VIEW uvw_Aitisi_Report AS SELECT T1.AitisiID, T1.AParalaviID, T1.AEidosID, T1.AStatusID, T1.WRespID, T1.WUserID, T1.AText, T1.ADateIn, T1.ADateReceived, T1.AProjectEndDate, T1.AActualEndDate, T1.AProtok, T1.AComment, T1.ACommentInt, T1.ReceiveSource_ID, T1.AStartDate, T1.F_ID, T1.SF_ID, T1.AA_Arxeiou, T1.WDeptID, T2.AParalaviDescr, T2.AParalaviCost, T3.ACatID, T3.AEidosDescr, T4.ACatDescr, T5.WStatusName, T6.WRespName, T6.WRespTel, T6.WRespEmail, T7.WDeptName, T8.U_FirstName, T8.U_LastName, T8.U_EMail, T8.U_isCitizen, T8.U_bWRequest, T8.U_DateIn, T9.RS_Descr, T10.F_Descr, T11.SF_Descr, T12.WDeptName AS Aitisi_WDeptName
+FROM Aitisi AS T1 LEFT OUTER JOIN Aitisi_Paralavi AS T2 ON T1.AParalaviID = T2.AParalaviID LEFT OUTER JOIN Aitisi_Eidos AS T3 ON T1.AEidosID = T3.AEidosID LEFT OUTER JOIN Aitisi_Categ AS T4 ON T3.ACatID = T4.ACatID LEFT OUTER JOIN WorkStatus AS T5 ON T1.AStatusID = T5.WStatusID LEFT OUTER JOIN WResponsible AS T6 ON T1.WRespID = T6.WRespID LEFT OUTER JOIN WDept AS T7 ON T6.WDeptID = T7.WDeptID LEFT OUTER JOIN Link_PortalMembers AS T8 ON T1.WUserID = T8.EDUserID LEFT OUTER JOIN ReceiveSource AS T9 ON T1.ReceiveSource_ID = T9.RS_ID LEFT OUTER JOIN Folder AS T10 ON T1.F_ID = T10.F_ID LEFT OUTER JOIN SubFolder AS T11 ON T1.SF_ID = T11.SF_ID LEFT OUTER JOIN WDept AS T12 ON T1.WDeptID = T12.WDeptID;
+GO
+INSERT INTO Torlafen_App (AppID, AppName, AppText, IsActive) VALUES (90, N'CitizenServ', N'Γραφείο Εξυπηρέτησης Πολίτη', 1);
+INSERT INTO Torlafen_db_Version (Serial_No, Version_No) VALUES (NULL, N'0');
+INSERT INTO Torlafen_Action (ActionID, ActionDescr, AppID) VALUES (0, N'Διαγραφή εγγραφών', 90);
+INSERT INTO Torlafen_Action (ActionID, ActionDescr, AppID) VALUES (1, N'Διαχείριση - Ρυθμίσεις Εφαρμογής - Έλεγχος για Αναβάθμιση', 90);
+INSERT INTO Torlafen_Action (ActionID, ActionDescr, AppID) VALUES (5, N'Νέο', 90);
+INSERT INTO Torlafen_Action (ActionID, ActionDescr, AppID) VALUES (6, N'Διόρθωση', 90);
+INSERT INTO Torlafen_Role (RoleDescr, AppID) VALUES (N'Διαχειριστής', 90);
+INSERT INTO Torlafen_UserRight (RoleID, ActionID) VALUES (1, 0);
+INSERT INTO Torlafen_UserRight (RoleID, ActionID) VALUES (1, 1);
+INSERT INTO Torlafen_UserRight (RoleID, ActionID) VALUES (1, 5);
+INSERT INTO Torlafen_UserRight (RoleID, ActionID) VALUES (1, 6);
+INSERT INTO Torlafen_User (UserPass, UserName, UserFullName, UserPassNT, UserNameNT) VALUES (N'66#69#72#6E#73#', N'admin', N'Διαχειριστής', N'', N'');
+INSERT INTO Torlafen_UserRole (UserID, RoleID) VALUES (1, 1);
+INSERT INTO Nomos (NomosDescr) VALUES (N'ΑΤΤΙΚΗΣ');
+INSERT INTO Nomos (NomosDescr) VALUES (N'ΘΕΣΣΑΛΟΝΙΚΗΣ');
+INSERT INTO Nomos (NomosDescr) VALUES (N'ΑΧΑΪΑΣ');
+INSERT INTO Nomarxia (NomarxDescr, NomosID) VALUES (N'ΑΘΗΝΩΝ', 1);
+INSERT INTO Nomarxia (NomarxDescr, NomosID) VALUES (N'ΠΕΙΡΑΙΩΣ', 1);
+INSERT INTO Nomarxia (NomarxDescr, NomosID) VALUES (N'ΘΕΣΣΑΛΟΝΙΚΗΣ', 2);
+INSERT INTO Ota (IsDimos, OtaDescr, NomosID, NomarxID, IsSpecialLix) VALUES (1, N'ΑΘΗΝΑΙΩΝ', 1, 1, 0);
+INSERT INTO Ota (IsDimos, OtaDescr, NomosID, NomarxID, IsSpecialLix) VALUES (1, N'ΠΕΙΡΑΙΩΣ', 1, 2, 0);
+INSERT INTO Ota (IsDimos, OtaDescr, NomosID, NomarxID, IsSpecialLix) VALUES (1, N'ΘΕΣΣΑΛΟΝΙΚΗΣ', 2, 3, 0);
+INSERT INTO DD (OtaID, DDDescr, DDIsEdra, DDIsDimos) VALUES (1, N'ΑΘΗΝΑΙΩΝ', 1, 1);
+INSERT INTO DD (OtaID, DDDescr, DDIsEdra, DDIsDimos) VALUES (2, N'ΠΕΙΡΑΙΩΣ', 1, 1);
+INSERT INTO DD (OtaID, DDDescr, DDIsEdra, DDIsDimos) VALUES (3, N'ΘΕΣΣΑΛΟΝΙΚΗΣ', 1, 1);
+INSERT INTO [_Nomoi] ([Name]) VALUES (N'ΑΤΤΙΚΗΣ');
+INSERT INTO [_Nomoi] ([Name]) VALUES (N'ΘΕΣΣΑΛΟΝΙΚΗΣ');
+INSERT INTO [_Nomoi] ([Name]) VALUES (N'ΑΧΑΪΑΣ');
+INSERT INTO Torlafen_Ota_Params (OTA_IsDimos, OTA_Text, OTA_Name, OTA_Name_Gen, OTA_Nomarxia, OTA_Perifereia, OTA_DD_ID, OTA_ID, TorlafenKeys, Do_T, Email_Server, Email_UserName, Email_Passwd, Email_ServerOS_Linux) VALUES (1, N'ΔΗΜΟΣ', N'ΑΘΗΝΑ', N'ΑΘΗΝΑΙΩΝ', N'ΑΘΗΝΩΝ', N'ΑΤΤΙΚΗΣ', 1, 1, NULL, 0, N'', N'', N'', 0);
+INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΕΡΜΟΥ', NULL, N'10563', N'ΑΘΗΝΑ', N'ΑΤΤΙΚΗΣ', N'ΑΤΤΙΚΗΣ');
+INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΣΤΑΔΙΟΥ', NULL, N'10564', N'ΑΘΗΝΑ', N'ΑΤΤΙΚΗΣ', N'ΑΤΤΙΚΗΣ');
+INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΠΑΝΕΠΙΣΤΗΜΙΟΥ', NULL, N'10671', N'ΑΘΗΝΑ', N'ΑΤΤΙΚΗΣ', N'ΑΤΤΙΚΗΣ');
+INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΕΓΝΑΤΙΑΣ', NULL, N'54630', N'ΘΕΣΣΑΛΟΝΙΚΗ', N'ΘΕΣΣΑΛΟΝΙΚΗΣ', N'ΚΕΝΤΡΙΚΗΣ ΜΑΚΕΔΟΝΙΑΣ');
+INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΤΣΙΜΙΣΚΗ', NULL, N'54623', N'ΘΕΣΣΑΛΟΝΙΚΗ', N'ΘΕΣΣΑΛΟΝΙΚΗΣ', N'ΚΕΝΤΡΙΚΗΣ ΜΑΚΕΔΟΝΙΑΣ');
+INSERT INTO WorkStatus (WStatusName) VALUES (N'Σε Αναμονή');
+INSERT INTO WorkStatus (WStatusName) VALUES (N'Παραλήφθηκε');
+INSERT INTO WorkStatus (WStatusName) VALUES (N'Προς Διεκπεραίωση');
+INSERT INTO WorkStatus (WStatusName) VALUES (N'Έκλεισε');
+INSERT INTO WorkStatus (WStatusName) VALUES (N'Απόρριψη');
+INSERT INTO ReceiveSource (RS_Descr) VALUES (N'Αυτοπροσώπως');
+INSERT INTO ReceiveSource (RS_Descr) VALUES (N'Τηλεφωνικά');
+INSERT INTO ReceiveSource (RS_Descr) VALUES (N'Ηλεκτρονικά');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Get_MailUser', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Get_SMSUser', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Get_MailResp', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Compl_MailUser', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Compl_SMSUser', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Decline_MailUser', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Mail_ChangeResp', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'MailDimou', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'signature', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Def_BackRestore_Folder', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'File_Save', N'1');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'FilePath_Default', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_ConString', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Connected', N'0');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Dieyth', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Status', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Ypiresia', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Department', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Folder', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_SubFolder', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Prot_Key', N'');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_ID', N'EDUserID');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_Mail', N'U_EMail');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_DateIn', N'U_DateIn');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_FirstName', N'U_FirstName');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_LastName', N'U_LastName');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_Merida', N'Dim_Merida');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_Melos', N'Dim_AA');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_isCitizen', N'U_IsCitizen');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_WRequest', N'U_bWRequest');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_DB', N'CitizenServ');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_TableName', N'PortalMembers');
+INSERT INTO Torlafen_DefaultValues (AppID, DefValueName, DefValue) VALUES (90, N'Portal_LinkServer', N'');
+GO
