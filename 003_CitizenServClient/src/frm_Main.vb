@@ -37,6 +37,12 @@ Public Class frm_Main
             Application.Exit()
             Exit Sub
         End If
+        ' Background update check against the folder named by the Update_Path setting of the
+        ' .exe.config (QuaneMex reads the same setting); only where updating is allowed.
+        If mnu_AppUpdate.Enabled Then
+            Dim chk As New Check_Version(AddressOf CitizenServ.DAL.Check_Version.Check_App_Version)
+            chk.BeginInvoke(System.Configuration.ConfigurationManager.AppSettings("Update_Path"), Application.StartupPath, My.Application.Info.Version.ToString, Path.GetFileName(Application.ExecutablePath), AddressOf Async_Check_Version, Nothing)
+        End If
     End Sub
 
 #Region "Close Click"
