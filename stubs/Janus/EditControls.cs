@@ -30,11 +30,12 @@ namespace Janus.Windows.EditControls
     {
         static readonly ToolTip tips = new ToolTip();
         Icon icon;
+        Size imageSize = new Size(16, 16);
         string toolTipText = "";
 
         public string ToolTipText { get => toolTipText; set { toolTipText = value ?? ""; tips.SetToolTip(this, toolTipText); } }
-        public Icon Icon { get => icon; set { icon = value; Image = value == null ? null : new Icon(value, ImageSize).ToBitmap(); } }
-        public Size ImageSize { get; set; } = new Size(16, 16);
+        public Icon Icon { get => icon; set { icon = value; Image = value == null ? null : new Icon(value, imageSize).ToBitmap(); } }
+        public Size ImageSize { get => imageSize; set { imageSize = value; Icon = icon; } }
         public Color FlatBorderColor { get; set; }
         public VisualStyle VisualStyle { get; set; }
         public UIButton() { ImageAlign = ContentAlignment.MiddleLeft; TextImageRelation = TextImageRelation.ImageBeforeText; }

@@ -16,6 +16,7 @@ using System.IO;
 using System.Linq;
 using System.Text;
 using System.Windows.Forms;
+using JSortOrder = Janus.Windows.GridEX.SortOrder;
 
 namespace Janus.Windows.GridEX
 {
@@ -153,6 +154,7 @@ namespace Janus.Windows.GridEX
             {
                 Rows.Clear();
                 Columns.Clear();
+                SortColumn = null;
                 var list = GetList();
                 PropertyDescriptorCollection props = null;
                 if (list != null)
@@ -180,8 +182,7 @@ namespace Janus.Windows.GridEX
                     }
                     Rows.AddRange(rows.ToArray());
                     var key = root.LayoutSortKeys.FirstOrDefault();
-                    if (key?.Column.View?.DataGridView == this)
-                        Sort(key.Column.View, key.SortOrder == Janus.Windows.GridEX.SortOrder.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
+                    if (key?.Column.View?.DataGridView == this) SortBy(key.Column, key.SortOrder);
                     if (Rows.Count > 0) MoveTo(0);
                 }
             }
@@ -195,8 +196,8 @@ namespace Janus.Windows.GridEX
             var type = c.Prop == null ? null : Nullable.GetUnderlyingType(c.Prop.PropertyType) ?? c.Prop.PropertyType;
             DataGridViewColumn v;
             if (c.ColumnType == ColumnType.Image) v = new DataGridViewImageColumn { DefaultCellStyle = { NullValue = null } };
-            else if (c.HasValueList) v = new DataGridViewComboBoxColumn { DataSource = c.ValueList.ToList(), ValueMember = "Value", DisplayMember = "Text", SortMode = DataGridViewColumnSortMode.Automatic };
-            else if (c.ButtonText != null) v = new DataGridViewButtonColumn { SortMode = DataGridViewColumnSortMode.Automatic };
+            else if (c.HasValueList) v = new DataGridViewComboBoxColumn { DataSource = c.ValueList.ToList(), ValueMember = "Value", DisplayMember = "Text" };
+            else if (c.ButtonText != null) v = new DataGridViewButtonColumn();
             else if (type == typeof(bool)) v = new DataGridViewCheckBoxColumn();
             else v = new DataGridViewTextBoxColumn();
             v.Name = c.Key;
@@ -204,6 +205,7 @@ namespace Janus.Windows.GridEX
             v.Width = c.Width;
             v.Visible = c.Visible;
             v.Tag = c;
+            v.SortMode = DataGridViewColumnSortMode.Programmatic;
             if (type != null && type != typeof(object) && !(v is DataGridViewComboBoxColumn)) v.ValueType = type;
             if (c.EditType == EditType.NoEdit || c.Prop == null || c.Prop.IsReadOnly) v.ReadOnly = true;
             return v;
@@ -221,14 +223,31 @@ namespace Janus.Windows.GridEX
         static bool Same(object a, object b) =>
             Equals(a, b) || !IsNull(a) && !IsNull(b) && (IsNumber(a) && IsNumber(b) ? Convert.ToDecimal(a) == Convert.ToDecimal(b) : Convert.ToString(a) == Convert.ToString(b));
 
-        protected override void OnSortCompare(DataGridViewSortCompareEventArgs e)
+        internal GridEXColumn SortColumn;
+        internal JSortOrder SortDirection;
+
+        /// Sorts the rows by the column's values (numbers as numbers, empty values first).
+        internal void SortBy(GridEXColumn c, JSortOrder order)
         {
-            object a = e.CellValue1, b = e.CellValue2;
-            e.SortResult = IsNull(a) || IsNull(b) ? (IsNull(a) ? 0 : 1) - (IsNull(b) ? 0 : 1)
-                : a.GetType() == b.GetType() && a is IComparable ca ? ca.CompareTo(b)
-                : IsNumber(a) && IsNumber(b) ? Convert.ToDecimal(a).CompareTo(Convert.ToDecimal(b))
-                : string.Compare(Convert.ToString(a), Convert.ToString(b), StringComparison.CurrentCulture);
-            e.Handled = true;
+            SortColumn = c;
+            SortDirection = order;
+            foreach (DataGridViewColumn col in Columns) col.HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.None;
+            c.View.HeaderCell.SortGlyphDirection = order == JSortOrder.Descending ? System.Windows.Forms.SortOrder.Descending : System.Windows.Forms.SortOrder.Ascending;
+            int i = c.View.Index, sign = order == JSortOrder.Descending ? -1 : 1;
+            Sort(Comparer<DataGridViewRow>.Create((x, y) => sign * Compare(x.Cells[i].Value, y.Cells[i].Value)));
+        }
+
+        static int Compare(object a, object b) =>
+            IsNull(a) || IsNull(b) ? (IsNull(a) ? 0 : 1) - (IsNull(b) ? 0 : 1)
+            : a.GetType() == b.GetType() && a is IComparable ca ? ca.CompareTo(b)
+            : IsNumber(a) && IsNumber(b) ? Convert.ToDecimal(a).CompareTo(Convert.ToDecimal(b))
+            : string.Compare(Convert.ToString(a), Convert.ToString(b), StringComparison.CurrentCulture);
+
+        protected override void OnColumnHeaderMouseClick(DataGridViewCellMouseEventArgs e)
+        {
+            base.OnColumnHeaderMouseClick(e);
+            if (e.Button == MouseButtons.Left && e.ColumnIndex >= 0 && Columns[e.ColumnIndex].Tag is GridEXColumn c && c.ColumnType != ColumnType.Image)
+                SortBy(c, SortColumn == c && SortDirection == JSortOrder.Ascending ? JSortOrder.Descending : JSortOrder.Ascending);
         }
 
         protected override void OnCellFormatting(DataGridViewCellFormattingEventArgs e)

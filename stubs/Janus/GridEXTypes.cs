@@ -15,7 +15,7 @@ namespace Janus.Windows.GridEX
 {
     public enum InheritableBoolean { Default, True, False }
     public enum TriState { Empty, True, False }
-    public enum View { TableView, CardView, SingleCard }
+    public enum View { TableView, CardView, Table, AllRecords, SingleRecord }
     public enum SelectionMode { SingleSelection, MultipleSelection }
     public enum ConditionOperator { Equal, NotEqual }
     public enum CellToolTip { NoToolTip, TrimmedText, TruncatedText, RecordText }
@@ -93,8 +93,7 @@ namespace Janus.Windows.GridEX
         public bool HasValueList { get; set; }
         public bool LimitToList { get; set; }
         public GridEXValueListItemCollection ValueList { get; } = new GridEXValueListItemCollection();
-        public SortOrder SortOrder => View?.DataGridView?.SortedColumn == View && View != null
-            ? (View.DataGridView.SortOrder == System.Windows.Forms.SortOrder.Descending ? SortOrder.Descending : SortOrder.Ascending) : SortOrder.None;
+        public SortOrder SortOrder => Table?.Grid?.SortColumn == this ? Table.Grid.SortDirection : SortOrder.None;
     }
 
     public class GridEXColumnCollection : List<GridEXColumn>
