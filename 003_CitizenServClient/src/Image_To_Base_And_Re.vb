@@ -313,7 +313,7 @@ Public Class Image_To_Base_And_Re
 
                 ' Handles pending window messages between rows, so other handlers can run while
                 ' the tiles are still being built.
-                Application.DoEvents()
+                Windows.Forms.Application.DoEvents()
                 'Dynamic Δημιουργία PictureBox
                 PBox = New PictureBox
                 ' From here on Me.PBox is the new tile, not the designer's box. Width and Height
@@ -398,7 +398,7 @@ Public Class Image_To_Base_And_Re
                         xPos = xPos + 114
                     End With
                 End If
-                Application.DoEvents()
+                Windows.Forms.Application.DoEvents()
                 ' The tile holds the separate image returned by GetThumbnailImage, so the source
                 ' image can be released.
                 pic.Dispose()
@@ -904,8 +904,8 @@ Public Class Image_To_Base_And_Re
         OLD_No_GrideExColumns = GridEX1.Tables(0).Columns.Count
         OLD_RootTable = GridEX1.RootTable.Columns
 
-        If Dir(Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl") <> "" Then
-            Dim stream1 As Stream = File.OpenRead(Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
+        If Dir(Windows.Forms.Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl") <> "" Then
+            Dim stream1 As Stream = File.OpenRead(Windows.Forms.Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
             GridEX1.LoadLayoutFile(stream1)
             stream1.Close()
 
@@ -1027,9 +1027,9 @@ Public Class Image_To_Base_And_Re
                 Next
 
                 If Has_Changes Then
-                    File.Delete(Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
+                    File.Delete(Windows.Forms.Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
                 Else
-                    Dim aStream As Stream = File.Create(Application.StartupPath _
+                    Dim aStream As Stream = File.Create(Windows.Forms.Application.StartupPath _
                     & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
                     GridEX1.SaveLayoutFile(aStream)
                     aStream.Flush() 'cleaning the contents of the buffer
@@ -1037,7 +1037,7 @@ Public Class Image_To_Base_And_Re
                 End If
 
             Else
-                File.Delete(Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
+                File.Delete(Windows.Forms.Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
             End If
 
         Catch ex As Exception

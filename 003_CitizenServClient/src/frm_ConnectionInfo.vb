@@ -6,8 +6,8 @@ Public Class frm_ConnectionInfo
 
     Public Sub New()
         Dim lbl As New Label
-        Dim cs As New SqlClient.SqlConnectionStringBuilder(Globals.ConString)
-        Dim cn As New SqlClient.SqlConnection(Globals.ConString)
+        Dim cs As New SqlClient.SqlConnectionStringBuilder(CitizenServ.DAL.Globals.ConString)
+        Dim cn As New SqlClient.SqlConnection(CitizenServ.DAL.Globals.ConString)
         Dim state As String
         Try
             cn.Open()

@@ -34,14 +34,14 @@ Public Class frm_Main
     Private Sub frm_Main_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         CitizenServ.DAL.Globals.SetConString(CitizenServ.DAL.Globals.Decrypt_Constring("" & System.Configuration.ConfigurationManager.AppSettings("ConString")))
         If Not LoginUser() Then
-            Application.Exit()
+            Windows.Forms.Application.Exit()
             Exit Sub
         End If
         ' Background update check against the folder named by the Update_Path setting of the
         ' .exe.config (QuaneMex reads the same setting); only where updating is allowed.
         If mnu_AppUpdate.Enabled Then
             Dim chk As New Check_Version(AddressOf CitizenServ.DAL.Check_Version.Check_App_Version)
-            chk.BeginInvoke(System.Configuration.ConfigurationManager.AppSettings("Update_Path"), Application.StartupPath, My.Application.Info.Version.ToString, Path.GetFileName(Application.ExecutablePath), AddressOf Async_Check_Version, Nothing)
+            chk.BeginInvoke(System.Configuration.ConfigurationManager.AppSettings("Update_Path"), Windows.Forms.Application.StartupPath, My.Application.Info.Version.ToString, Path.GetFileName(Windows.Forms.Application.ExecutablePath), AddressOf Async_Check_Version, Nothing)
         End If
     End Sub
 
@@ -177,7 +177,7 @@ Public Class frm_Main
                 If Me.Invoke(Update_Msg, "Υπάρχει μια Νέα Έκδοση για την Εφαρμογή." & vbCrLf & "Θέλετε να γίνει τώρα η Αναβάθμιση;", "Νέα Έκδοση...", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
 
                     Try
-                        Dim par As String = Application.StartupPath & "\QuaneMex.exe"
+                        Dim par As String = Windows.Forms.Application.StartupPath & "\QuaneMex.exe"
                         Dim parameter As String = "| " & System.Reflection.Assembly.GetExecutingAssembly.CodeBase.Split("/"c)(System.Reflection.Assembly.GetExecutingAssembly.CodeBase.Split("/"c).GetUpperBound(0))
                         ' Throws if the updater executable is missing, which leads to the message
                         ' below.
@@ -202,7 +202,7 @@ Public Class frm_Main
     ''' </summary>
     Private Function LoginUser() As Boolean
         Dim FolderName As String
-        FolderName = Application.StartupPath
+        FolderName = Windows.Forms.Application.StartupPath
         Dim i As Integer, Icons_Path As String
         Dim fManageDb As New frm_ManageDB
 
@@ -382,7 +382,7 @@ Public Class frm_Main
     ''' </summary>
     Private Sub mnu_LogOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_LogOff.Click
         If Not Me.LoginUser Then
-            Application.Exit()
+            Windows.Forms.Application.Exit()
         End If
     End Sub
 
@@ -439,7 +439,7 @@ Public Class frm_Main
 
                     End If
                 Else
-                    Dim filePath As String = Application.StartupPath & "\QuaneMex.exe"
+                    Dim filePath As String = Windows.Forms.Application.StartupPath & "\QuaneMex.exe"
                     ' Uses the same "| " plus file-name argument format as the automatic check,
                     ' here with a fixed executable name.
                     Dim parameters As String = "| " & "CitizenServ.Client.exe"

@@ -275,7 +275,7 @@ Partial Public Class frm_ManageDB
         Try
             If pBackUp Then
                 lbl_App_Base.Text = "Δημιουργία Αντίγραφου Ασφαλείας της Βάσης Δεδομένων..."
-                Application.DoEvents()
+                Windows.Forms.Application.DoEvents()
                 Me.Cursor = Cursors.WaitCursor
                 ProgressBar1.Value = 1
                 ' Join blocks the UI thread until the backup thread ends, so the upgrade never
@@ -286,7 +286,7 @@ Partial Public Class frm_ManageDB
                 BackUp_DB_Thread.Join()
                 Me.Cursor = Cursors.Default
                 lbl_App_Base.Text = "Αναβάθμιση..."
-                Application.DoEvents()
+                Windows.Forms.Application.DoEvents()
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -434,8 +434,8 @@ Partial Public Class frm_ManageDB
         System.Windows.Forms.MessageBox.Show("Επανεκκίνηση εφαρμογής για ενεργοποίηση νέων ρυθμίσεων.", "Επανεκκίνηση Εφαρμογής...")
         ' Application.Exit only asks the forms to close and then returns, so the new instance
         ' starts before this process ends.
-        Application.Exit()
-        System.Diagnostics.Process.Start(Application.StartupPath & "\" & System.IO.Path.GetFileName(Reflection.Assembly.GetExecutingAssembly().Location))
+        Windows.Forms.Application.Exit()
+        System.Diagnostics.Process.Start(Windows.Forms.Application.StartupPath & "\" & System.IO.Path.GetFileName(Reflection.Assembly.GetExecutingAssembly().Location))
     End Sub
 
 End Class

@@ -42,13 +42,13 @@ Partial Public Class frm_ManageDB
 
                 Try
                     lbl_Exec_Restore.Text = "Βήμα 1 από 3: Δημιουργία σημείου αναφοράς..."
-                    Application.DoEvents()
+                    Windows.Forms.Application.DoEvents()
                     BackUp_DB_Thread = New Threading.Thread(AddressOf BackUp_DB)
                     BackUp_DB_Thread.Start()
                     ' Join makes this handler wait until the backup thread ends, so the restore
                     ' below never starts before it.
                     BackUp_DB_Thread.Join()
-                    Application.DoEvents()
+                    Windows.Forms.Application.DoEvents()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
                 End Try
@@ -68,14 +68,14 @@ Partial Public Class frm_ManageDB
 
                 Try
                     ' Thread Restore Database...
-                    Application.DoEvents()
+                    Windows.Forms.Application.DoEvents()
                     Me.PictureBox_Exec_Restore.Visible = True
                     Restore_DB_Thread = New Threading.Thread(AddressOf Restore_DB)
                     ' There is no Join here, so the restore runs while the form stays responsive,
                     ' and Restore_DB itself re-enables the buttons. This Try catches only failures
                     ' to create or start the thread, not errors inside Restore_DB.
                     Restore_DB_Thread.Start()
-                    Application.DoEvents()
+                    Windows.Forms.Application.DoEvents()
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
                     lbl_Exec_Restore.Text = ""
@@ -145,7 +145,7 @@ Partial Public Class frm_ManageDB
 
             Str_State = "Βήμα 2 από 3: Κλείσιμο συνδέσεων σε Βάση Δεδομένων..."
             Set_State()
-            Application.DoEvents()
+            Windows.Forms.Application.DoEvents()
 
             ' Kills every session on the target database in ascending spid order. Each pass takes
             ' the smallest spid above the last one, and the loop ends when MIN returns NULL. This
@@ -168,7 +168,7 @@ Partial Public Class frm_ManageDB
 
             Str_State = "Βήμα 3 από 3: Επαναφορά Βάσης από Αντίγραφο Ασφαλείας..."
             Set_State()
-            Application.DoEvents()
+            Windows.Forms.Application.DoEvents()
 
             ' When the server runs on another machine, the backup file must be readable from that
             ' machine's disk. It therefore goes through the server's share, unless the chosen path
@@ -287,7 +287,7 @@ Partial Public Class frm_ManageDB
 
             End If
 
-            Application.DoEvents()
+            Windows.Forms.Application.DoEvents()
 
             Str_State = "Η Επαναφορά ολοκληρώθηκε επιτυχώς."
             ' This runs on the worker thread, so control updates go through Invoke.

@@ -41,12 +41,12 @@ Public Class frm_Search_Aitisi
                 Next
 
                 If Found_Change Then
-                    System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
+                    System.IO.File.Delete(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
                 Else
                     Dim objStream As System.IO.Stream
                     ' There is one layout file per user in the 1032 folder next to the executable.
                     ' Load reads the same path.
-                    objStream = System.IO.File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
+                    objStream = System.IO.File.Create(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
                     GridEX1.SaveLayoutFile(objStream)
                     objStream.Flush()
                     objStream.Close()
@@ -54,7 +54,7 @@ Public Class frm_Search_Aitisi
 
             Else
 
-                System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
+                System.IO.File.Delete(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
 
             End If
 
@@ -105,10 +105,10 @@ Public Class frm_Search_Aitisi
         OLD_No_GrideExColumns = GridEX1.Tables(0).Columns.Count
         OLD_RootTable = GridEX1.RootTable.Columns
 
-        If Dir(Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl") <> "" Then
+        If Dir(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl") <> "" Then
 
             Dim objStream As System.IO.Stream
-            objStream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
+            objStream = System.IO.File.OpenRead(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
             GridEX1.LoadLayoutFile(objStream)
             objStream.Close()
 

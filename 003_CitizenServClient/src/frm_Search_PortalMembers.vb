@@ -22,11 +22,11 @@ Public Class frm_Search_PortalMembers
                 Next
                 If L_Flag Then
                     'Διαγραφή αρχείου Layout
-                    System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
+                    System.IO.File.Delete(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
                 Else
                     ' One file per user under StartupPath\1032, the same path Load reads back.
                     Dim fs As System.IO.Stream
-                    fs = System.IO.File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
+                    fs = System.IO.File.Create(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
                     Me.GridEX1.SaveLayoutFile(fs)
                     fs.Flush()
                     fs.Close()
@@ -34,7 +34,7 @@ Public Class frm_Search_PortalMembers
                 End If
             Else
                 'Διαγραφή αρχείου Layout
-                System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
+                System.IO.File.Delete(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
             End If
         Catch cEx As Exception
         End Try
@@ -73,9 +73,9 @@ Public Class frm_Search_PortalMembers
         OLD_No_GrideExColumns = GridEX1.Tables(0).Columns.Count
         OLD_RootTable = GridEX1.RootTable.Columns
 
-        If Dir(Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl") <> "" Then
+        If Dir(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl") <> "" Then
             Dim fs As System.IO.Stream
-            fs = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
+            fs = System.IO.File.OpenRead(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
             Me.GridEX1.LoadLayoutFile(fs)
             fs.Close()
             fs = Nothing

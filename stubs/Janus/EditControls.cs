@@ -82,8 +82,10 @@ namespace Janus.Windows.EditControls
         protected override void OnDropDown(EventArgs e) { base.OnDropDown(e); if (readOnly) BeginInvoke((Action)(() => DroppedDown = false)); }
     }
 
-    public class UIGroupBox : GroupBox
+    public class UIGroupBox : GroupBox, System.ComponentModel.ISupportInitialize
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         public Janus.Windows.UI.Dock.PanelVisualStyle VisualStyle { get; set; }
         public UIFormatStyle FormatStyle { get; } = new UIFormatStyle();
         public Color BorderColor { get; set; }

@@ -1,0 +1,102 @@
+' Work requests and certificates: BR_WorkRequest's rules, and records saved and found again through
+' the Client's own forms against the SQL Server stand-in.
+Imports CitizenServ.Client
+
+Public Class WorkRequestTests
+
+    ' The designers' controls are Friend; the tests reach them by name.
+    Private Shared Function Ctl(ByVal f As System.Windows.Forms.Form, ByVal name As String) As Object
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    Private Shared Function Refusal(ByVal o As WorkRequest) As String
+        Return Assert.Throws(Of ApplicationException)(Sub() BR_WorkRequest.Save_Data(o)).Message
+    End Function
+
+    <Fact>
+    Public Sub BR_WorkRequest_RefusesMissingFieldsAndDatesOutOfOrder()
+        Dim msg As String = Refusal(New WorkRequest())
+        For Each field As String In {"'Κατηγορία Αιτήματος'", "'Τύπος Αιτήματος'", "'Κατάσταση'", "'Χρήστης'", "'Θέμα'", "'Περιγραφή'"}
+            Assert.Contains(field, msg)
+        Next
+
+        Dim o As New WorkRequest With {.WSourceID = 1, .WTypeID = 1, .WStatusID = 1, .WUserID = 1, .WTitle = "Θέμα", .WText = "Κείμενο",
+                                       .WDateIn = #3/10/2024#, .WDateReceived = #3/12/2024#, .WStartDate = #3/11/2024#}
+        msg = Refusal(o)
+        Assert.Contains("'Ημ/νία Έναρξης' δεν μπορεί να είναι μικρότερη της 'Ημ/νία Παραλαβής'", msg)
+        Assert.DoesNotContain("'Θέμα'", msg)
+        o.WStartDate = #3/9/2024#
+        o.WProjectEndDate = #3/8/2024#
+        msg = Refusal(o)
+        Assert.Contains("'Ημ/νία Έναρξης' δεν μπορεί να είναι μικρότερη της 'Ημ/νίας Εισαγωγής'", msg)
+        Assert.Contains("'Προγρ. Περάτωση' δεν μπορεί να είναι μικρότερη της 'Ημ/νία Έναρξης'", msg)
+        o.WStartDate = Nothing
+        o.WProjectEndDate = Nothing
+        o.WActualEndDate = #3/11/2024#
+        Assert.Contains("'Περάτωση' δεν μπορεί να είναι μικρότερη της 'Ημ/νία Παραλαβής'", Refusal(o))
+    End Sub
+
+    <Fact>
+    Public Sub WorkRequest_SavedByTheEditForm_IsFoundByTheSearchForm()
+        TestDb.Use()
+        Dim title As String = "Λακκούβα " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim id As Integer
+        Using f As New frm_EditWorkRequest
+            f.Preload_Data()
+            f.InitData(-1)
+            Ctl(f, "txt_WTitle").Text = title
+            Ctl(f, "txt_WText").Text = "Στο πεζοδρόμιο"
+            For Each name As String In {"cmb_WSource", "cmb_WType", "cmb_WStatus", "cmb_WUser"}
+                Ctl(f, name).BoundID = 1
+            Next
+            Ctl(f, "adr_Address").AddrRoad = "ΕΡΜΟΥ"
+            Assert.True(f.SaveRecord())
+            id = CInt(Ctl(f, "txt_ID").Text)
+        End Using
+
+        Using s As New frm_SearchWorkRequest
+            s.Show()
+            Ctl(s, "TabControl1").SelectedIndex = 0
+            Ctl(s, "txt_AA").Text = "Α" & id
+            Ctl(s, "bt_Search").PerformClick()
+            Dim grid As Object = Ctl(s, "GridEX1")
+            Assert.Equal(1, grid.RowCount)
+            Assert.Equal(title, grid.GetRow(0).Cells("WTitle").Text)
+            Assert.Equal("Σε Αναμονή", grid.GetRow(0).Cells("WStatusName").Text)
+        End Using
+
+        Using f As New frm_EditWorkRequest
+            f.InitData(id)
+            Assert.Equal(title, Ctl(f, "txt_WTitle").Text)
+            Assert.Equal("ΕΡΜΟΥ", Ctl(f, "adr_Address").AddrRoad)
+        End Using
+        Provide_Data.DeleteSqlWorkRequest(id, "")
+    End Sub
+
+    <Fact>
+    Public Sub Certificate_SavedByTheEditForm_IsReloaded()
+        TestDb.Use()
+        Dim id As Integer
+        Using f As New frm_EditAitisi
+            f.Preload_Data()
+            f.InitData(-1)
+            Ctl(f, "txt_AText").Text = "Πιστοποιητικό οικογενειακής κατάστασης"
+            Ctl(f, "txt_AProtok").Text = "1234"
+            Ctl(f, "cmb_AStatus").BoundID = 2
+            Ctl(f, "dt_AProjectEndDate").BindableValue = #5/20/2024#
+            Assert.True(f.SaveRecord())
+            id = CInt(Ctl(f, "txt_ID").Text)
+        End Using
+
+        Using f As New frm_EditAitisi
+            f.InitData(id)
+            Assert.Equal("Πιστοποιητικό οικογενειακής κατάστασης", Ctl(f, "txt_AText").Text)
+            Assert.Equal("1234", Ctl(f, "txt_AProtok").Text)
+            Assert.Equal("Παραλήφθηκε", Ctl(f, "cmb_AStatus").BoundText)
+            Assert.Equal(#5/20/2024#, CDate(Ctl(f, "dt_AProjectEndDate").BindableValue).Date)
+            Assert.Equal(DBNull.Value, Ctl(f, "dt_AActualEndDate").BindableValue)
+        End Using
+        Provide_Data.DeleteSqlAitisi(id, "")
+    End Sub
+
+End Class
