@@ -51,6 +51,7 @@ Public Class DalTests
             End If
             Assert.Equal(If(failing, 1, 0), Load_Data.LoadAllRoleFromDb("", "", CStr(app.AppID), -1).Count)
             Assert.Equal(If(failing, 1, 0), Globals.GetDataSet("select * from Torlafen_App where AppID=" & app.AppID).Tables(0).Rows.Count)
+            If failing Then Provide_Data.DeleteSqlApplicationTrans(app.AppID)
         Next
     End Sub
 
