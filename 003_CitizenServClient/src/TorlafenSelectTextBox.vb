@@ -13,7 +13,8 @@ Public Class TorlafenSelectTextBox
 
     Public Sub New()
         bt_Select.Text = "..."
-        bt_Select.Width = 24
+        bt_Select.Width = 28
+        bt_Select.Padding = New Padding(0)
         bt_Select.Dock = DockStyle.Right
         TextBox.Dock = DockStyle.Fill
         TextBox.ReadOnly = True

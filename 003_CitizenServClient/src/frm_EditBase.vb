@@ -64,9 +64,9 @@ Public Class EditToolbar
         bt_Next = Add(Panel, ">", API.ButtonTag.tagNext)
         bt_Last = Add(Panel, ">|", API.ButtonTag.tagLast)
         bt_New = Add(Panel, "Νέα", API.ButtonTag.tagNew)
-        bt_Edit = Add(Panel, "Αλλαγή", API.ButtonTag.tagEdit)
+        bt_Edit = Add(Panel, "Αλλ.", API.ButtonTag.tagEdit)
         bt_Delete = Add(Panel, "Διαγρ.", API.ButtonTag.tagDelete)
-        bt_Save = Add(Panel, "Αποθήκ.", API.ButtonTag.tagSave)
+        bt_Save = Add(Panel, "Αποθ.", API.ButtonTag.tagSave)
         bt_Search = Add(Panel, "Αναζ.", API.ButtonTag.tagSearch)
         bt_Help = Add(Panel, "?", API.ButtonTag.tagHelp)
         bt_Close = Add(Panel, "X", API.ButtonTag.tagClose)
@@ -80,6 +80,8 @@ Public Class EditToolbar
         bt.Tag = Tag
         bt.AutoSize = True
         bt.AutoSizeMode = AutoSizeMode.GrowAndShrink
+        bt.Margin = New Padding(0)
+        bt.Padding = New Padding(0)
         AddHandler bt.Click, Sub(s As Object, e As EventArgs) RaiseEvent ButtonClick(CType(CType(s, Button).Tag, API.ButtonTag))
         Panel.Controls.Add(bt)
         Return bt

@@ -221,15 +221,15 @@ Partial Class frm_EditReport
         '
         Me.bt_AddParam.Location = New System.Drawing.Point(8, 440)
         Me.bt_AddParam.Name = "bt_AddParam"
-        Me.bt_AddParam.Size = New System.Drawing.Size(120, 24)
+        Me.bt_AddParam.Size = New System.Drawing.Size(150, 24)
         Me.bt_AddParam.TabIndex = 9
         Me.bt_AddParam.Text = "Νέα Παράμετρος"
         '
         'bt_DelParam
         '
-        Me.bt_DelParam.Location = New System.Drawing.Point(136, 440)
+        Me.bt_DelParam.Location = New System.Drawing.Point(166, 440)
         Me.bt_DelParam.Name = "bt_DelParam"
-        Me.bt_DelParam.Size = New System.Drawing.Size(120, 24)
+        Me.bt_DelParam.Size = New System.Drawing.Size(150, 24)
         Me.bt_DelParam.TabIndex = 10
         Me.bt_DelParam.Text = "Διαγραφή Παραμέτρου"
         '

@@ -28,6 +28,7 @@ Partial Public Class frm_ManageDB
             Me.StartPosition = FormStartPosition.CenterParent
             Me.WindowState = FormWindowState.Normal
         End If
+        Me.ActiveControl = TabControl1 ' Mono's TabControl throws when a removed page holds the active control (LoginUser selects txt_User_Update)
         Me.TabControl1.TabPages.Clear()
         ' Owner is read late-bound. A form's ToString starts with its full type name, so the match
         ' is on the owner's type. From frm_Login only the first tab shows. From frm_Main the
@@ -435,7 +436,7 @@ Partial Public Class frm_ManageDB
         ' Application.Exit only asks the forms to close and then returns, so the new instance
         ' starts before this process ends.
         Windows.Forms.Application.Exit()
-        System.Diagnostics.Process.Start(Windows.Forms.Application.StartupPath & "\" & System.IO.Path.GetFileName(Reflection.Assembly.GetExecutingAssembly().Location))
+        System.Diagnostics.Process.Start(Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileName(Reflection.Assembly.GetExecutingAssembly().Location))
     End Sub
 
 End Class

@@ -30,7 +30,7 @@ Partial Class frm_Update_Report
         GridEXColumn1.Caption = "Ημερομηνία"
         GridEXColumn1.DataMember = "AL_DateIn"
         GridEXColumn1.Key = "AL_DateIn"
-        GridEXColumn1.Width = 120
+        GridEXColumn1.Width = 140
         GridEXColumn2.Caption = "Αναβάθμιση"
         GridEXColumn2.DataMember = "AL_Rec_ID"
         GridEXColumn2.Key = "AL_Rec_ID"
@@ -38,7 +38,7 @@ Partial Class frm_Update_Report
         GridEXColumn3.Caption = "Υπολογιστής"
         GridEXColumn3.DataMember = "AL_PC_Name"
         GridEXColumn3.Key = "AL_PC_Name"
-        GridEXColumn3.Width = 120
+        GridEXColumn3.Width = 100
         GridEXColumn4.Caption = "Χρήστης"
         GridEXColumn4.DataMember = "UserFullName"
         GridEXColumn4.Key = "UserFullName"

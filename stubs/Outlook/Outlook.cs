@@ -52,8 +52,8 @@ namespace Microsoft.Office.Interop.Outlook
             using (var msg = new MailMessage { From = new MailAddress("outlook@localhost", app.Profile), Subject = Subject, Body = Body })
             using (var smtp = new SmtpClient { DeliveryMethod = SmtpDeliveryMethod.SpecifiedPickupDirectory, PickupDirectoryLocation = dir })
             {
-                foreach (var a in To.Split(',', ';')) if (a.Trim() != "") msg.To.Add(a.Trim());
-                foreach (var a in CC.Split(',', ';')) if (a.Trim() != "") msg.CC.Add(a.Trim());
+                foreach (var a in (To ?? "").Split(',', ';')) if (a.Trim() != "") msg.To.Add(a.Trim());
+                foreach (var a in (CC ?? "").Split(',', ';')) if (a.Trim() != "") msg.CC.Add(a.Trim());
                 foreach (var f in Attachments.Files) msg.Attachments.Add(new Attachment(f));
                 smtp.Send(msg);
             }

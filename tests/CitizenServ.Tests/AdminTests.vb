@@ -1,4 +1,5 @@
-' Administration: users through BR_Torlafen_User; roles with their rights through frm_EditRole.
+' Administration: users through BR_Torlafen_User and frm_SearchUsers, roles with their rights
+' through frm_EditRole.
 Public Class AdminTests
 
     Private Shared Function NewName() As String
@@ -35,25 +36,24 @@ Public Class AdminTests
     ''' <summary>
     ''' The checked actions of frm_EditRole's list, as ActionIDs.
     ''' </summary>
-    Private Shared Function Checked(ByVal f As System.Windows.Forms.Form) As Long()
-        Return CType(f.Controls("chk_Rights"), System.Windows.Forms.CheckedListBox).CheckedItems.Cast(Of CitizenServ.Objects.Action).Select(Function(a) CLng(a.ActionID)).ToArray
+    Private Shared Function Checked(ByVal f As CitizenServ.Client.frm_EditRole) As Long()
+        Return f.chk_Rights.CheckedItems.Cast(Of CitizenServ.Objects.Action).Select(Function(a) CLng(a.ActionID)).ToArray
     End Function
 
     <Fact>
-    Public Sub EditRole_SavesTheRightsChecked_AndTheRoleGivesItsUserThem()
+    Public Sub EditRole_SavesTheRightsChecked_AndAUserGivenTheRoleLogsInWithThem()
         TestDb.Use()
         Dim name As String = NewName()
         Dim id As Integer
         Using f As New CitizenServ.Client.frm_EditRole
             f.PreloadData()
             f.InitData(-1)
-            f.Controls("txt_Descr").Text = name
-            CType(f.Controls("cmb_Application"), Janus.Windows.EditControls.UIComboBox).SelectedValue = Globals.App_ID
+            f.txt_Descr.Text = name
+            f.cmb_Application.SelectedValue = Globals.App_ID
             ' The application's actions are listed unchecked; Νέο (5) and Διόρθωση (6) are ticked.
-            Dim list As System.Windows.Forms.CheckedListBox = f.Controls("chk_Rights")
             Assert.Empty(Checked(f))
-            For i As Integer = 0 To list.Items.Count - 1
-                list.SetItemChecked(i, {5, 6}.Contains(CInt(list.Items(i).ActionID)))
+            For i As Integer = 0 To f.chk_Rights.Items.Count - 1
+                f.chk_Rights.SetItemChecked(i, {5, 6}.Contains(CInt(f.chk_Rights.Items(i).ActionID)))
             Next
             Assert.True(f.SaveRecord())
             id = f.IDs(f.CurrentIndex)
@@ -61,27 +61,35 @@ Public Class AdminTests
         Using f As New CitizenServ.Client.frm_EditRole
             f.PreloadData()
             f.InitData(id)
-            Assert.Equal(name, f.Controls("txt_Descr").Text)
+            Assert.Equal(name, f.txt_Descr.Text)
             Assert.Equal({5L, 6L}, Checked(f))
             ' Unticking Νέο removes that right alone.
             f.EnableFields(True)
-            Dim list As System.Windows.Forms.CheckedListBox = f.Controls("chk_Rights")
-            list.SetItemChecked(list.Items.IndexOf(list.CheckedItems(0)), False)
+            f.chk_Rights.SetItemChecked(f.chk_Rights.Items.IndexOf(f.chk_Rights.CheckedItems(0)), False)
             Assert.True(f.SaveRecord())
         End Using
         Assert.Equal({6L}, Load_Data.LoadAllUserRightFromDb(id, "", "", -1).ToArray.Select(Function(x) CLng(x.ActionID)))
 
-        ' A user given the role logs in with its rights.
-        Dim u As New AppUser
-        u.UserName = NewName()
-        u.UserPass = "pw"
-        Dim userID As Integer = BR_Torlafen_User.Save_Data(u)
-        Dim link As New UserRole
-        link.UserID = userID
-        link.RoleID = id
-        Provide_Data.AddSqlUserRole(link)
-        Assert.Equal({6L}, Load_Data.LoadActionsForUser(userID).ToArray.Select(Function(x) CLng(x.ActionID)))
-        Provide_Data.DeleteSqlAppUserTrans(userID)
+        ' A user added in frm_SearchUsers and given the role logs in with its rights.
+        Dim user As String = NewName()
+        Using f As New CitizenServ.Client.frm_SearchUsers
+            f.Show()
+            f.TabControl1.SelectedIndex = 2
+            f.txt_UserName.Text = user
+            f.txt_UserPass.Text = "pw"
+            f.chk_Roles.SetItemChecked(f.chk_Roles.FindStringExact(name), True)
+            f.bt_Save.PerformClick()
+        End Using
+        Using f As New CitizenServ.Client.frm_Login
+            f.Show()
+            f.txt_UserName.Text = user
+            f.txt_Password.Text = "pw"
+            f.bt_OK.PerformClick()
+            Assert.Equal(System.Windows.Forms.DialogResult.OK, f.DialogResult)
+        End Using
+        Assert.True(CitizenServ.Client.API.HasAction(6))
+        Assert.False(CitizenServ.Client.API.HasAction(5))
+        Provide_Data.DeleteSqlAppUserTrans(CitizenServ.Client.API.UserID)
         Provide_Data.DeleteSqlRole(id)
     End Sub
 

@@ -86,6 +86,8 @@ INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES 
 INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΠΑΝΕΠΙΣΤΗΜΙΟΥ', NULL, N'10671', N'ΑΘΗΝΑ', N'ΑΤΤΙΚΗΣ', N'ΑΤΤΙΚΗΣ');
 INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΕΓΝΑΤΙΑΣ', NULL, N'54630', N'ΘΕΣΣΑΛΟΝΙΚΗ', N'ΘΕΣΣΑΛΟΝΙΚΗΣ', N'ΚΕΝΤΡΙΚΗΣ ΜΑΚΕΔΟΝΙΑΣ');
 INSERT INTO Torlafen_eltaaddress (street, [no], zip, area, nomos, perif) VALUES (N'ΤΣΙΜΙΣΚΗ', NULL, N'54623', N'ΘΕΣΣΑΛΟΝΙΚΗ', N'ΘΕΣΣΑΛΟΝΙΚΗΣ', N'ΚΕΝΤΡΙΚΗΣ ΜΑΚΕΔΟΝΙΑΣ');
+INSERT INTO Torlafen_Argies (Arg_Date, Arg_Descr) VALUES ('2026-12-25', 'Χριστούγεννα');
+INSERT INTO Torlafen_Argies (Arg_Date, Arg_Descr) VALUES ('2027-01-01', 'Πρωτοχρονιά');
 INSERT INTO WorkStatus (WStatusName) VALUES (N'Σε Αναμονή');
 INSERT INTO WorkStatus (WStatusName) VALUES (N'Παραλήφθηκε');
 INSERT INTO WorkStatus (WStatusName) VALUES (N'Προς Διεκπεραίωση');
