@@ -490,6 +490,7 @@ CREATE TEMP TABLE sysdatabases (name TEXT COLLATE NOCASE, dbid INTEGER, database
                 using var s = new SqliteConnection($"Data Source={src};Pooling=False"); s.Open();
                 using var d = new SqliteConnection($"Data Source={file};Pooling=False"); d.Open();
                 s.BackupDatabase(d);
+                Run(d, "PRAGMA journal_mode=DELETE"); // one self-contained file: a read-only restore then leaves no -wal/-shm beside it
             }
             else
             {

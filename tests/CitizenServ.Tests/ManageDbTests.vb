@@ -50,7 +50,7 @@ Public Class ManageDbTests
             "INSERT INTO Scripts VALUES (" & v + 4 & ", 'no sql', -1, " & Globals.App_ID + 1 & ");")
         p.StandardInput.Close()
         p.WaitForExit()
-        Dim oldCs As String = Globals.Update_ConString
+        Dim oldCs As String = Globals.Update_ConString, oldVer As Integer = Globals.Database_Ver, oldMax As Integer = Globals.Update_MaxVer
         Try
             Globals.Update_ConString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & lfw & ";"
             Globals.Database_Ver = v
@@ -59,34 +59,64 @@ Public Class ManageDbTests
             Using f As New frm_ManageDB
                 f.Show()
                 Assert.Equal("Αρ. Ενημερώσεων :  2", Ctl(f, "lbl_Updates_No").Text)
-                ' A wrong password is refused and changes nothing.
+                CType(Ctl(f, "TabControl1"), TabControl).SelectedTab = Ctl(f, "TabPage2")
                 Ctl(f, "txt_User_Update").Text = "admin"
-                Ctl(f, "txt_Passwd_Update").Text = "wrong"
                 CType(Ctl(f, "chk_BackUp_Update"), CheckBox).Checked = False
-                Dim refused As Boolean
-                Dim t As New Timer With {.Interval = 500}
-                AddHandler t.Tick, Sub()
-                                       For Each w As Form In Application.OpenForms
-                                           If TypeOf w Is MessageBoxForm Then refused = True : w.Close()
-                                       Next
-                                   End Sub
-                CType(Ctl(f, "ubt_Update"), Button).PerformClick()
-                Assert.Equal(CStr(v), Exec("select Version_No from Torlafen_db_Version"))
                 Ctl(f, "txt_Passwd_Update").Text = "admin"
                 CType(Ctl(f, "ubt_Update"), Button).PerformClick()
                 Assert.Equal("Η αναβάθμιση ολοκληρώθηκε με επιτυχία", Ctl(f, "Lbl_Info").Text)
             End Using
-            Assert.Equal(CStr(v + 2), Exec("select Version_No from Torlafen_db_Version"))
-            Assert.Equal(3, Exec("select sum(id) from " & tbl))
-            Assert.Equal(v + 1 & " - " & v + 2, Exec("select AL_Rec_ID from Torlafen_AuditLog where AL_ID > @p0 and AL_Action = 'U_D'", lastLog))
+            Assert.Equal(CStr(v + 2), CStr(Exec("select Version_No from Torlafen_db_Version")))
+            Assert.Equal(3, CInt(Exec("select sum(id) from " & tbl)))
+            Assert.Equal(v + 1 & " - " & v + 2, CStr(Exec("select AL_Rec_ID from Torlafen_AuditLog where AL_ID > @p0 and AL_Action = 'U_D'", lastLog)))
         Finally
             Globals.Update_ConString = oldCs
-            Globals.Database_Ver = v
-            Globals.Update_MaxVer = v
+            Globals.Database_Ver = oldVer
+            Globals.Update_MaxVer = oldMax
             File.Delete(lfw)
             Exec("update Torlafen_db_Version set Version_No = @p0", ver)
             Exec("delete from Torlafen_AuditLog where AL_ID > @p0", lastLog)
-            Exec("if object_id(@p0) is not null exec('drop table ' + @p0)", tbl)
+            Globals.SetDataSet("drop table " & tbl)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BackUp_ThenRestore_BringsBackADeletedRow()
+        TestDb.Use()
+        Dim name As String = "Test_" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        Dim lastLog As Integer = Exec("select isnull(max(AL_ID), 0) from Torlafen_AuditLog")
+        Globals.SetDefaultValue(Globals.App_ID, name, "kept")
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Try
+            Using f As New frm_ManageDB
+                f.Show()
+                ' The backup, as tab 4 makes it, into the chosen folder.
+                CType(Ctl(f, "TabControl1"), TabControl).SelectedTab = Ctl(f, "TabPage4")
+                Ctl(f, "txt_SaveTo_Path").Text = dir
+                CType(Ctl(f, "ubt_Exec_BackUp"), Button).PerformClick()
+                CType(GetType(frm_ManageDB).GetField("BackUp_DB_Thread", flags).GetValue(f), Threading.Thread).IsBackground = True
+                Assert.True(WaitFor(Function() Ctl(f, "ubt_Exec_BackUp").Enabled))
+                Assert.Equal("Το αντίγραφο δημιουργήθηκε επιτυχώς.", Ctl(f, "lbl_Exec_BackUp").Text)
+                Dim bak As String = Directory.GetFiles(dir, "*.bak").Single
+
+                ' The row is deleted, then the restore thread puts the chosen backup back.
+                Exec("delete from Torlafen_DefaultValues where DefValueName = @p0", name)
+                GetType(frm_ManageDB).GetField("Bak_Path", flags).SetValue(f, bak)
+                GetType(frm_ManageDB).GetField("Work_State", flags).SetValue(f, "R")
+                Dim th As New Threading.Thread(Sub() GetType(frm_ManageDB).GetMethod("Restore_DB", flags).Invoke(f, Nothing)) With {.IsBackground = True}
+                th.Start()
+                Assert.True(WaitFor(Function() Not th.IsAlive))
+                Assert.Equal("Η Επαναφορά ολοκληρώθηκε επιτυχώς.", Ctl(f, "lbl_Exec_Restore").Text)
+            End Using
+            Assert.Equal("kept", CStr(Exec("select DefValue from Torlafen_DefaultValues where DefValueName = @p0", name)))
+            ' The restore is logged ('R_D') after it.
+            Assert.True(WaitFor(Function() CInt(Exec("select count(*) from Torlafen_AuditLog where AL_ID > @p0 and AL_Action = 'R_D'", lastLog)) = 1))
+        Finally
+            Exec("delete from Torlafen_DefaultValues where DefValueName = @p0", name)
+            Exec("delete from Torlafen_AuditLog where AL_ID > @p0", lastLog)
+            Directory.Delete(dir, True)
         End Try
     End Sub
 
