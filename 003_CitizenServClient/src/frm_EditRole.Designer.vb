@@ -16,7 +16,7 @@ Partial Class frm_EditRole
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cmb_Application As Janus.Windows.EditControls.UIComboBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents chk_Rights As System.Windows.Forms.CheckedListBox
+    Friend WithEvents sel_Rights As CitizenServ.Client.SelectCombo
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -26,7 +26,7 @@ Partial Class frm_EditRole
         Me.Label2 = New System.Windows.Forms.Label
         Me.cmb_Application = New Janus.Windows.EditControls.UIComboBox
         Me.Label3 = New System.Windows.Forms.Label
-        Me.chk_Rights = New System.Windows.Forms.CheckedListBox
+        Me.sel_Rights = New CitizenServ.Client.SelectCombo
         Me.SuspendLayout()
         '
         'Toolbar1
@@ -80,25 +80,23 @@ Partial Class frm_EditRole
         Me.Label3.Text = "Δικαιώματα"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'chk_Rights
+        'sel_Rights
         '
-        Me.chk_Rights.CheckOnClick = True
-        Me.chk_Rights.DisplayMember = "ActionDescr"
-        Me.chk_Rights.Location = New System.Drawing.Point(100, 96)
-        Me.chk_Rights.Name = "chk_Rights"
-        Me.chk_Rights.Size = New System.Drawing.Size(320, 180)
-        Me.chk_Rights.TabIndex = 3
+        Me.sel_Rights.Location = New System.Drawing.Point(100, 96)
+        Me.sel_Rights.Name = "sel_Rights"
+        Me.sel_Rights.Size = New System.Drawing.Size(420, 200)
+        Me.sel_Rights.TabIndex = 3
         '
         'frm_EditRole
         '
-        Me.ClientSize = New System.Drawing.Size(440, 290)
+        Me.ClientSize = New System.Drawing.Size(530, 310)
         Me.Controls.Add(Me.txt_ID)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.txt_Descr)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.cmb_Application)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.chk_Rights)
+        Me.Controls.Add(Me.sel_Rights)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False

@@ -54,7 +54,9 @@ Public Class frm_EditRole
     ''' Lists the actions of the chosen application, checking those the stored role holds.
     ''' </summary>
     Private Sub LoadRights()
-        chk_Rights.Items.Clear()
+        sel_Rights.Clear()
+        sel_Rights.lstSource.DisplayMember = "ActionDescr"
+        sel_Rights.lstTarget.DisplayMember = "ActionDescr"
         If cmb_Application.SelectedIndex = -1 Then Exit Sub
         Dim Rights As UserRightCollection = Nothing
         If txt_ID.Text <> "" Then Rights = Load_Data.LoadAllUserRightFromDb(txt_ID.Text, "", "", -1)
@@ -65,7 +67,8 @@ Public Class frm_EditRole
                     If Rights(i).ActionID = a.ActionID Then bHas = True
                 Next
             End If
-            chk_Rights.Items.Add(a, bHas)
+            sel_Rights.Add(a)
+            If bHas Then sel_Rights.lstTarget.Items.Add(a)
         Next
     End Sub
 
@@ -93,8 +96,8 @@ Public Class frm_EditRole
                 Provide_Data.UpdateSqlRole(o)
             End If
             Dim Checked As New List(Of Integer)
-            For Each a As CitizenServ.Objects.Action In chk_Rights.CheckedItems
-                Checked.Add(a.ActionID)
+            For i As Integer = 0 To sel_Rights.SelectedCount - 1
+                If Not Checked.Contains(sel_Rights(i).ActionID) Then Checked.Add(sel_Rights(i).ActionID)
             Next
             Dim Rights As UserRightCollection = Load_Data.LoadAllUserRightFromDb(txt_ID.Text, "", "", -1)
             For i As Integer = 0 To Rights.Count - 1
@@ -183,7 +186,7 @@ Public Class frm_EditRole
         Toolbar1.SaveEnabled = bEnable
         txt_Descr.ReadOnly = Not bEnable
         cmb_Application.ReadOnly = Not bEnable
-        chk_Rights.Enabled = bEnable
+        sel_Rights.Enabled = bEnable
     End Sub
 
     Private Sub EnableNavigation()

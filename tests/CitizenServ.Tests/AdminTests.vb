@@ -34,10 +34,10 @@ Public Class AdminTests
     End Sub
 
     ''' <summary>
-    ''' The checked actions of frm_EditRole's list, as ActionIDs.
+    ''' The actions in frm_EditRole's list of granted rights, as ActionIDs.
     ''' </summary>
     Private Shared Function Checked(ByVal f As CitizenServ.Client.frm_EditRole) As Long()
-        Return f.chk_Rights.CheckedItems.Cast(Of CitizenServ.Objects.Action).Select(Function(a) CLng(a.ActionID)).ToArray
+        Return f.sel_Rights.lstTarget.Items.Cast(Of CitizenServ.Objects.Action).Select(Function(a) CLng(a.ActionID)).ToArray
     End Function
 
     <Fact>
@@ -46,26 +46,32 @@ Public Class AdminTests
         Dim name As String = NewName()
         Dim id As Integer
         Using f As New CitizenServ.Client.frm_EditRole
+            f.Show()
             f.PreloadData()
             f.InitData(-1)
             f.txt_Descr.Text = name
             f.cmb_Application.SelectedValue = Globals.App_ID
-            ' The application's actions are listed unchecked; Νέο (5) and Διόρθωση (6) are ticked.
+            ' The application's actions are available, none granted; Νέο (5) and Διόρθωση (6) are added.
             Assert.Empty(Checked(f))
-            For i As Integer = 0 To f.chk_Rights.Items.Count - 1
-                f.chk_Rights.SetItemChecked(i, {5, 6}.Contains(CInt(f.chk_Rights.Items(i).ActionID)))
+            For i As Integer = 0 To f.sel_Rights.AvailableCount - 1
+                If {5, 6}.Contains(CInt(f.sel_Rights.AvailableItem(i).ActionID)) Then
+                    f.sel_Rights.lstSource.SelectedIndex = i
+                    f.sel_Rights.btnAdd.PerformClick()
+                End If
             Next
             Assert.True(f.SaveRecord())
             id = f.IDs(f.CurrentIndex)
         End Using
         Using f As New CitizenServ.Client.frm_EditRole
+            f.Show()
             f.PreloadData()
             f.InitData(id)
             Assert.Equal(name, f.txt_Descr.Text)
             Assert.Equal({5L, 6L}, Checked(f))
-            ' Unticking Νέο removes that right alone.
+            ' Removing Νέο removes that right alone.
             f.EnableFields(True)
-            f.chk_Rights.SetItemChecked(f.chk_Rights.Items.IndexOf(f.chk_Rights.CheckedItems(0)), False)
+            f.sel_Rights.lstTarget.SelectedIndex = 0
+            f.sel_Rights.btnRemove.PerformClick()
             Assert.True(f.SaveRecord())
         End Using
         Assert.Equal({6L}, Load_Data.LoadAllUserRightFromDb(id, "", "", -1).ToArray.Select(Function(x) CLng(x.ActionID)))
