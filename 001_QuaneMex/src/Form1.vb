@@ -24,10 +24,10 @@ Public Class Form1
 
             ' Files of the update location (1032\*.xml, the update notes, among them) newer than
             ' the local copy.
-            Dim newer As New List(Of String)
+            Dim newer As New Dictionary(Of String, String)
             For Each src As String In Directory.GetFiles(upd, "*", SearchOption.AllDirectories)
                 Dim local As String = Path.Combine(Application.StartupPath, src.Substring(upd.Length).TrimStart("\"c, "/"c))
-                If Not File.Exists(local) OrElse File.GetLastWriteTimeUtc(src) > File.GetLastWriteTimeUtc(local) Then newer.Add(src)
+                If Not File.Exists(local) OrElse File.GetLastWriteTimeUtc(src) > File.GetLastWriteTimeUtc(local) Then newer.Add(src, local)
             Next
             If newer.Count = 0 Then
                 ListBox1.Items.Add("Η εφαρμογή είναι ενημερωμένη.")
@@ -38,8 +38,8 @@ Public Class Form1
             For Each p As Process In Process.GetProcessesByName(Path.GetFileNameWithoutExtension([Global].App))
                 If p.CloseMainWindow() Then p.WaitForExit(10000)
             Next
-            For Each src As String In newer
-                Dim local As String = Path.Combine(Application.StartupPath, src.Substring(upd.Length).TrimStart("\"c, "/"c))
+            For Each src As String In newer.Keys
+                Dim local As String = newer(src)
                 ' The running updater is staged; the program swaps it in at its next login.
                 If UCase(Path.GetFileName(local)) = "QUANEMEX.EXE" Then local = Path.Combine(Path.GetDirectoryName(local), "QuaneMex_NewUpdated.exe")
                 Directory.CreateDirectory(Path.GetDirectoryName(local))

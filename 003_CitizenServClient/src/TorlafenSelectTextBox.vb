@@ -53,6 +53,14 @@ Public Class TorlafenSelectTextBox
         End Set
     End Property
 
+    ''' <summary>
+    ''' Shows a stored record's key and its text.
+    ''' </summary>
+    Public Sub SetBound(ByVal pID As Object, ByVal pText As Object)
+        BoundText = "" & pText
+        BoundID = pID
+    End Sub
+
     Public Property [ReadOnly]() As Boolean
         Get
             Return Not bt_Select.Enabled

@@ -70,16 +70,16 @@ Public Class frm_EditAitisi
         txt_AA_Arxeiou.Text = "" & o.AA_Arxeiou
         txt_AComment.Text = "" & o.AComment
         txt_ACommentInt.Text = "" & o.ACommentInt
-        Set_Select(cmb_ACateg, o.ACatID, o.ACatDescr)
-        Set_Select(cmb_AEidos, o.AEidosID, o.AEidosDescr)
-        Set_Select(cmb_AParalavi, o.AParalaviID, o.AParalaviDescr)
-        Set_Select(cmb_AStatus, o.AStatusID, o.WStatusName)
-        Set_Select(cmb_WUser, o.WUserID, Trim(o.U_LastName & " " & o.U_FirstName))
-        Set_Select(cmb_WResp, o.WRespID, o.WRespName)
-        Set_Select(cmb_WDept, o.WDeptID, o.Aitisi_WDeptName)
-        Set_Select(cmb_ReceiveSource, o.ReceiveSource_ID, o.RS_Descr)
-        Set_Select(cmb_Folder, o.F_ID, o.F_Descr)
-        Set_Select(cmb_SubFolder, o.SF_ID, o.SF_Descr)
+        cmb_ACateg.SetBound(o.ACatID, o.ACatDescr)
+        cmb_AEidos.SetBound(o.AEidosID, o.AEidosDescr)
+        cmb_AParalavi.SetBound(o.AParalaviID, o.AParalaviDescr)
+        cmb_AStatus.SetBound(o.AStatusID, o.WStatusName)
+        cmb_WUser.SetBound(o.WUserID, Trim(o.U_LastName & " " & o.U_FirstName))
+        cmb_WResp.SetBound(o.WRespID, o.WRespName)
+        cmb_WDept.SetBound(o.WDeptID, o.Aitisi_WDeptName)
+        cmb_ReceiveSource.SetBound(o.ReceiveSource_ID, o.RS_Descr)
+        cmb_Folder.SetBound(o.F_ID, o.F_Descr)
+        cmb_SubFolder.SetBound(o.SF_ID, o.SF_Descr)
         dt_ADateIn.BindableValue = o.ADateIn
         dt_ADateReceived.BindableValue = o.ADateReceived
         dt_AStartDate.BindableValue = o.AStartDate
@@ -89,11 +89,6 @@ Public Class frm_EditAitisi
         EnableNavigation()
         ShowRec()
 
-    End Sub
-
-    Private Sub Set_Select(ByVal c As TorlafenSelectTextBox, ByVal pID As Object, ByVal pText As Object)
-        c.BoundText = "" & pText
-        c.BoundID = pID
     End Sub
 
     ''' <summary>

@@ -77,15 +77,15 @@ Public Class frm_EditWorkRequest
         txt_WArea.Text = "" & o.WArea
         txt_WComment.Text = "" & o.WComment
         txt_WCommentInt.Text = "" & o.WCommentInt
-        Set_Select(cmb_WSource, o.WSourceID, o.WSourceName)
-        Set_Select(cmb_WType, o.WTypeID, o.WTypeName)
-        Set_Select(cmb_WStatus, o.WStatusID, o.WStatusName)
-        Set_Select(cmb_WResp, o.WRespID, o.WRespName)
-        Set_Select(cmb_WUser, o.WUserID, Trim(o.U_LastName & " " & o.U_FirstName))
-        Set_Select(cmb_WDept, o.WDeptID, o.WorkRequest_DeptName)
-        Set_Select(cmb_ReceiveSource, o.ReceiveSource_ID, o.RS_Descr)
-        Set_Select(cmb_Folder, o.F_ID, o.F_Descr)
-        Set_Select(cmb_SubFolder, o.SF_ID, o.SF_Descr)
+        cmb_WSource.SetBound(o.WSourceID, o.WSourceName)
+        cmb_WType.SetBound(o.WTypeID, o.WTypeName)
+        cmb_WStatus.SetBound(o.WStatusID, o.WStatusName)
+        cmb_WResp.SetBound(o.WRespID, o.WRespName)
+        cmb_WUser.SetBound(o.WUserID, Trim(o.U_LastName & " " & o.U_FirstName))
+        cmb_WDept.SetBound(o.WDeptID, o.WorkRequest_DeptName)
+        cmb_ReceiveSource.SetBound(o.ReceiveSource_ID, o.RS_Descr)
+        cmb_Folder.SetBound(o.F_ID, o.F_Descr)
+        cmb_SubFolder.SetBound(o.SF_ID, o.SF_Descr)
         dt_WDateIn.BindableValue = o.WDateIn
         dt_WDateReceived.BindableValue = o.WDateReceived
         dt_WStartDate.BindableValue = o.WStartDate
@@ -107,11 +107,6 @@ Public Class frm_EditWorkRequest
         EnableNavigation()
         ShowRec()
 
-    End Sub
-
-    Private Sub Set_Select(ByVal c As TorlafenSelectTextBox, ByVal pID As Object, ByVal pText As Object)
-        c.BoundText = "" & pText
-        c.BoundID = pID
     End Sub
 
     ''' <summary>
