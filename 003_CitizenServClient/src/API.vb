@@ -70,11 +70,9 @@ Public Class API
         ' A missing page is skipped silently; an error while opening it is shown to the user, not
         ' rethrown.
         Try
-            ' This check resolves Help\ against the working directory, while the opened path is
-            ' built from the executable's folder.
-            If IO.File.Exists(String.Concat("Help\", FormName, ".htm")) Then
-                strPath = IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
-                strPathDirectory = String.Concat(strPath, "\Help\", FormName, ".htm")
+            strPath = IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
+            strPathDirectory = String.Concat(strPath, "\Help\", FormName, ".htm")
+            If IO.File.Exists(strPathDirectory) Then
                 System.Diagnostics.Process.Start(strPathDirectory)
             End If
         Catch ex As Exception

@@ -14,6 +14,7 @@ Public Class TorlafenSelectOtaDD
 
     Public Sub New()
         Dim i As Integer = 0
+        Size = New Size(178, 44)
         For Each t As TextBox In New TextBox() {txt_Ota, txt_DD}
             t.ReadOnly = True
             t.BackColor = SystemColors.Window
@@ -21,10 +22,12 @@ Public Class TorlafenSelectOtaDD
             t.Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top
             i += 1
         Next
-        bt_Ota.SetBounds(152, 0, 24, 20)
-        bt_DD.SetBounds(152, 22, 24, 20)
+        bt_Ota.SetBounds(152, 0, 24, 22)
+        bt_DD.SetBounds(152, 22, 24, 22)
         bt_Ota.Text = "..."
         bt_DD.Text = "..."
+        bt_Ota.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+        bt_DD.Anchor = AnchorStyles.Top Or AnchorStyles.Right
         Controls.AddRange(New Control() {txt_Ota, txt_DD, bt_Ota, bt_DD})
     End Sub
 

@@ -150,9 +150,9 @@ Public Class frm_Default_Settings
             If myds.Tables.Count > 0 Then
                 If myds.Tables(0).Rows.Count > 0 Then
 
+                    Me.cmb_Folder.ValueMember = "F_ID"
                     Me.cmb_Folder.DataSource = myds.Tables(0)
                     Me.cmb_Folder.DisplayMember = "F_Descr"
-                    Me.cmb_Folder.ValueMember = "F_ID"
 
                 End If
             End If

@@ -33,6 +33,7 @@ Public Class frm_Main
     ''' </summary>
     Private Sub frm_Main_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         CitizenServ.DAL.Globals.SetConString(CitizenServ.DAL.Globals.Decrypt_Constring("" & System.Configuration.ConfigurationManager.AppSettings("ConString")))
+        CitizenServ.DAL.Globals.WinTemp_Folder = Path.GetTempPath.TrimEnd(Path.DirectorySeparatorChar)
         If Not LoginUser() Then
             Windows.Forms.Application.Exit()
             Exit Sub
@@ -281,6 +282,13 @@ Public Class frm_Main
             If i = 0 Then i = Len(Me.Text) + 1
             Me.Text = Mid$(Me.Text, 1, i - 1) & "  -  " & OtaParams.Ota_Text & " " & OtaParams.Ota_Name_Gen
             CitizenServ.DAL.Globals.Dimos = OtaParams.Ota_Text & " " & OtaParams.Ota_Name_Gen
+            ' The e-mail settings that frm_EditParamsOTA stores, and the query tool's trace flag.
+            Dim EmailParams As DataRow = CitizenServ.DAL.Globals.GetDataSet("select Email_Server, Email_UserName, Email_Passwd, Email_ServerOS_Linux from Torlafen_Ota_Params").Tables(0).Rows(0)
+            CitizenServ.DAL.Globals.Email_Server = "" & EmailParams("Email_Server")
+            CitizenServ.DAL.Globals.Email_UserName = "" & EmailParams("Email_UserName")
+            CitizenServ.DAL.Globals.Email_Passwd = "" & EmailParams("Email_Passwd")
+            CitizenServ.DAL.Globals.Email_ServerOS_Linux = EmailParams("Email_ServerOS_Linux").Equals(True)
+            CitizenServ.DAL.Globals.Check_Trace_State()
 
 
             Dim fLogin As New frm_Login
@@ -619,7 +627,7 @@ Public Class frm_Main
     End Sub
 
     Private Sub mnu_Folders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Folders.Click
-        If Not Form_Open("frm_SearchFolder") Then
+        If Not Form_Open("frm_SearchProt_Folder") Then
 
             Me.Cursor = Cursors.WaitCursor
             Me.Refresh()

@@ -58,7 +58,7 @@ Partial Public Class frm_Record_History
             CurrDs = New DataSet
 
             ' Single quotes are doubled so the ID stays inside the SQL string literal.
-            CurrDs = Globals.GetDataSet("select count(AL_ID) as cnt_u from Torlafen_AuditLog where AL_Rec_ID = '" & Replace(Rec_ID, "'", "''") & "' and AL_Action = 'U_R'")
+            CurrDs = Globals.GetDataSet("select count(AL_ID) as cnt_u from Torlafen_AuditLog where AL_Table = '" & Replace(Table_Name, "'", "''") & "' and AL_Rec_ID = '" & Replace(Rec_ID, "'", "''") & "' and AL_Action = 'U_R'")
             If CurrDs.Tables.Count > 0 Then
                 If CurrDs.Tables(0).Rows.Count > 0 Then
                     If CurrDs.Tables(0).Rows(0).Item("cnt_u") = 0 Then
@@ -111,7 +111,7 @@ Partial Public Class frm_Record_History
 
             CurrDs = New DataSet
             ' Only the first creation row is used.
-            CurrDs = Globals.GetDataSet("select AL_DateIn as I_R, AL_PC_Name, torlafen_user.UserName, AL_Data_Curr from Torlafen_AuditLog inner join torlafen_user on Torlafen_AuditLog.AL_UserID = torlafen_user.UserID where AL_Rec_ID = '" & Replace(Rec_ID, "'", "''") & "' and AL_Action = 'I_R'")
+            CurrDs = Globals.GetDataSet("select AL_DateIn as I_R, AL_PC_Name, torlafen_user.UserName, AL_Data_Curr from Torlafen_AuditLog inner join torlafen_user on Torlafen_AuditLog.AL_UserID = torlafen_user.UserID where AL_Table = '" & Replace(Table_Name, "'", "''") & "' and AL_Rec_ID = '" & Replace(Rec_ID, "'", "''") & "' and AL_Action = 'I_R'")
             If CurrDs.Tables.Count > 0 Then
                 If CurrDs.Tables(0).Rows.Count > 0 Then
 
@@ -166,7 +166,7 @@ Partial Public Class frm_Record_History
         Try
 
             CurrDs = New DataSet
-            CurrDs = Globals.GetDataSet("select AL_DateIn as D_R, AL_PC_Name, torlafen_user.UserName from Torlafen_AuditLog inner join torlafen_user on Torlafen_AuditLog.AL_UserID = torlafen_user.UserID where AL_Rec_ID = '" & Replace(Rec_ID, "'", "''") & "' and AL_Action = 'D_R'")
+            CurrDs = Globals.GetDataSet("select AL_DateIn as D_R, AL_PC_Name, torlafen_user.UserName from Torlafen_AuditLog inner join torlafen_user on Torlafen_AuditLog.AL_UserID = torlafen_user.UserID where AL_Table = '" & Replace(Table_Name, "'", "''") & "' and AL_Rec_ID = '" & Replace(Rec_ID, "'", "''") & "' and AL_Action = 'D_R'")
             If CurrDs.Tables.Count > 0 Then
                 If CurrDs.Tables(0).Rows.Count > 0 Then
                     Label2.Text = "Χρήστης : " & CurrDs.Tables(0).Rows(0).Item("UserName")

@@ -82,13 +82,17 @@ Partial Class frm_SearchWorkRequest
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl1.Location = New System.Drawing.Point(0, 28)
         Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.Size = New System.Drawing.Size(732, 378)
         Me.TabControl1.TabIndex = 6
         '
         'TabPage1
         '
         Me.TabPage1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txt_AA, Me.Label2, Me.cmd_StatusID, Me.Label3, Me.cmb_WUserID, Me.Label4, Me.cmb_WSource, Me.Label5, Me.cmb_WType, Me.Label6, Me.cmb_ReceiveSource, Me.Label7, Me.dt_DateIn_From, Me.Label9, Me.cmb_Count, Me.Label8, Me.dt_DateIn_To, Me.bt_Clear, Me.bt_Search})
+        Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Size = New System.Drawing.Size(724, 352)
         Me.TabPage1.Text = "Αναζήτηση (F8)"
         '
         'Label1
@@ -254,7 +258,9 @@ Partial Class frm_SearchWorkRequest
         'TabPage2
         '
         Me.TabPage2.Controls.Add(Me.GridEX1)
+        Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.Size = New System.Drawing.Size(724, 352)
         Me.TabPage2.Text = "Αποτελέσματα"
         '
         'GridEX1

@@ -57,8 +57,8 @@ namespace CDO
             using (var msg = new MailMessage { From = new MailAddress(From), Subject = Subject, Body = TextBody })
             using (var smtp = new SmtpClient(F("smtpserver"), int.TryParse(F("smtpserverport"), out var port) ? port : 25))
             {
-                foreach (var a in To.Split(',', ';')) if (a.Trim() != "") msg.To.Add(a.Trim());
-                foreach (var a in CC.Split(',', ';')) if (a.Trim() != "") msg.CC.Add(a.Trim());
+                foreach (var a in (To ?? "").Split(',', ';')) if (a.Trim() != "") msg.To.Add(a.Trim());
+                foreach (var a in (CC ?? "").Split(',', ';')) if (a.Trim() != "") msg.CC.Add(a.Trim());
                 foreach (var a in attachments) msg.Attachments.Add(new Attachment(a));
                 var pickup = F("smtpserverpickupdirectory");
                 var sendUsing = Configuration.Fields[Schema + "sendusing"].Value;
