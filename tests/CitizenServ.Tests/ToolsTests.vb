@@ -1,0 +1,63 @@
+' Help, connection info and the query tool, as frm_Main opens them.
+Imports System.IO
+Imports CitizenServ.Client
+
+Public Class ToolsTests
+
+    <Fact>
+    Public Sub ShowHelp_OpensThePageBesideTheProgram_WhateverTheWorkingFolder()
+        ' The program's own page, beside the running executable; the working folder has none.
+        Dim help As String = Path.Combine(Path.GetDirectoryName(Windows.Forms.Application.ExecutablePath), "Help")
+        Directory.CreateDirectory(help)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Help", "Gen_Form.htm"), Path.Combine(help, "Gen_Form.htm"), True)
+        Dim cwd As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        ' Opening the page is the desktop's part: here Process.Start answers with a message, which
+        ' ShowHelp shows; a missing page shows nothing.
+        Dim shown As String = Nothing
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each o As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray()
+                                   If o.Modal Then shown = o.Text : o.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            API.ShowHelp("No_Such_Topic")
+            Assert.Null(shown)
+            API.ShowHelp("Gen_Form")
+            Assert.NotNull(shown)
+        Finally
+            t.Stop()
+            Directory.SetCurrentDirectory(cwd)
+            Directory.Delete(help, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionInfo_ShowsTheServerAndDatabaseInUse()
+        TestDb.Use()
+        Using f As New frm_ConnectionInfo
+            Dim text As String = f.Controls(0).Text
+            Assert.Contains("127.0.0.1,", text)
+            Assert.Contains("Βάση Δεδομένων: CitizenServ", text)
+            Assert.Contains("Συνδεδεμένο", text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Query_ShowsTheRowsOfItsSql_AndTheServersMessageForABadTable()
+        TestDb.Use()
+        Using f As New frm_Query
+            f.Show()
+            f.TextBox1.Text = "select UserName from Torlafen_User where UserID = 1"
+            f.ubt_Execute.PerformClick()
+            Assert.Equal(1, f.GridEX2.RowCount)
+            Assert.Equal("admin", f.GridEX2.GetRow(0).Cells("UserName").Text)
+            f.TextBox1.Text = "select * from No_Such_Table"
+            f.ubt_Execute.PerformClick()
+            Assert.Contains("Invalid object name 'No_Such_Table'", f.txt_Errors.Text)
+        End Using
+    End Sub
+
+End Class
