@@ -99,4 +99,17 @@ Public Class WorkRequestTests
         Provide_Data.DeleteSqlAitisi(id, "")
     End Sub
 
+    <Fact>
+    Public Sub RecordHistory_CountsOnlyTheChangesOfTheRecordsOwnTable()
+        TestDb.Use()
+        Dim rec As String = CStr(New Random().Next(100000, 999999))
+        Globals.AuditLog("WorkRequest", New WorkRequest, "U_R", rec)
+        Globals.AuditLog("PortalMembers", New PortalMembers, "U_R", rec)
+        Using f As New frm_Record_History
+            f.Init_Data(rec, "WorkRequest")
+            f.Show()
+            Assert.Equal("Η εγγραφή έχει διορθωθεί 1 φορά.", Ctl(f, "Lbl_Info").Text)
+        End Using
+    End Sub
+
 End Class
