@@ -7,10 +7,6 @@ Imports CitizenServ.Client
 ' database as it found it.
 Public Class ManageDbTests
 
-    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Control
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     Private Shared Function Exec(ByVal sql As String, ByVal ParamArray values() As Object) As Object
         Using cn As SqlConnection = Globals.GetNewConnection(), cm As New SqlCommand(sql, cn)
             For i As Integer = 0 To values.Length - 1

@@ -4,10 +4,6 @@ Imports CitizenServ.Client
 
 Public Class PortalMembersTests
 
-    Private Shared Function Ctl(ByVal f As System.Windows.Forms.Form, ByVal name As String) As Object
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     <Fact>
     Public Sub PortalMember_SavedByTheEditForm_IsFound_AndItsEMailIsNotTakenTwice()
         TestDb.Use()

@@ -6,11 +6,6 @@ Imports CitizenServ.Client
 
 Public Class ReportTests
 
-    ' The designers' controls are Friend; the tests reach them by name.
-    Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Object
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     <Fact>
     Public Sub Report_ChosenWithItsParameter_HandsThePrintFormTheMatchingRows()
         TestDb.Use()

@@ -4,11 +4,6 @@ Imports CitizenServ.Client
 
 Public Class WorkRequestTests
 
-    ' The designers' controls are Friend; the tests reach them by name.
-    Private Shared Function Ctl(ByVal f As System.Windows.Forms.Form, ByVal name As String) As Object
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     Private Shared Function Refusal(ByVal o As WorkRequest) As String
         Return Assert.Throws(Of ApplicationException)(Sub() BR_WorkRequest.Save_Data(o)).Message
     End Function
