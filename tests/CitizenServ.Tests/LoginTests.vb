@@ -9,13 +9,7 @@ Public Class LoginTests
         f.txt_UserName.Text = name
         f.txt_Password.Text = pass
         ' A refusal shows a message box: close it as soon as it is up.
-        Dim t As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each o As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray()
-                                   If o IsNot f Then o.Close()
-                               Next
-                           End Sub
-        t.Start()
+        Dim t As Windows.Forms.Timer = Answering()
         f.bt_OK.PerformClick()
         t.Stop()
         Return f

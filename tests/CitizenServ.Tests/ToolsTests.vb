@@ -15,13 +15,7 @@ Public Class ToolsTests
         ' Opening the page is the desktop's part: here Process.Start answers with a message, which
         ' ShowHelp shows; a missing page shows nothing.
         Dim shown As String = Nothing
-        Dim t As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each o As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToArray()
-                                   If o.Modal Then shown = o.Text : o.Close()
-                               Next
-                           End Sub
-        t.Start()
+        Dim t As Windows.Forms.Timer = Answering(Sub(o) shown = o.Text)
         Try
             API.ShowHelp("No_Such_Topic")
             Assert.Null(shown)
