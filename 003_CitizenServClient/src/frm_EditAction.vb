@@ -117,7 +117,7 @@ Public Class frm_EditAction
                 ' sets the ID back to read-only.
                 If SaveRecord() Then InitData(CInt(txt_ActionID.Text))
             Case API.ButtonTag.tagHelp
-                API.ShowHelp("Manage")
+                API.ShowHelp("manage")
             Case API.ButtonTag.tagClose
                 Close()
             Case API.ButtonTag.tagSearch

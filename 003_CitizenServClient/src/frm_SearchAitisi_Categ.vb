@@ -154,7 +154,7 @@ Public Class frm_SearchAitisi_Categ
             ShowData()
 
         ElseIf e.Button.Tag = "HELP" Then
-            API.ShowHelp("gen_form")
+            API.ShowHelp("Gen_Form")
 
         ElseIf e.Button.Tag = "CLOSE" Then
             Me.Close()

@@ -149,7 +149,7 @@ Partial Public Class frm_SearchAitisi_Eidos
         ElseIf e.Button.Tag = "REFRESH" Then
             ShowData()
         ElseIf e.Button.Tag = "HELP" Then
-            ShowHelp("gen_form")
+            ShowHelp("Gen_Form")
         ElseIf e.Button.Tag = "CLOSE" Then
             Me.Close()
         End If

@@ -155,7 +155,7 @@ Public Class frm_SearchAitisi_Paralavi
         ElseIf e.Button.Tag = "REFRESH" Then
             ShowData()
         ElseIf e.Button.Tag = "HELP" Then
-            API.ShowHelp("gen_form")
+            API.ShowHelp("Gen_Form")
         ElseIf e.Button.Tag = "CLOSE" Then
             Me.Close()
         End If

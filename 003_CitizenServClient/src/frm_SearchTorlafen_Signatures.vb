@@ -99,7 +99,7 @@ Public Class frm_SearchTorlafen_Signatures
         ElseIf e.Button.Tag = "REFRESH" Then
             ShowData()
         ElseIf e.Button.Tag = "HELP" Then
-            ShowHelp("gen_form")
+            ShowHelp("Gen_Form")
         ElseIf e.Button.Tag = "CLOSE" Then
             Close()
         End If

@@ -208,7 +208,7 @@ Public Class frm_SearchWDept
         ElseIf e.Button.Tag = "REFRESH" Then
             ShowData()
         ElseIf e.Button.Tag = "HELP" Then
-            ShowHelp("gen_form")
+            ShowHelp("Gen_Form")
         ElseIf e.Button.Tag = "CLOSE" Then
             Me.Close()
         End If

@@ -195,7 +195,7 @@ Public Class frm_SearchWResponsible
         ElseIf e.Button.Tag = "REFRESH" Then
             ShowData()
         ElseIf e.Button.Tag = "HELP" Then
-            ShowHelp("gen_form")
+            ShowHelp("Gen_Form")
         ElseIf e.Button.Tag = "CLOSE" Then
             Me.Close()
         End If

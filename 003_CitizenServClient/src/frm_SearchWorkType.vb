@@ -243,7 +243,7 @@ Public Class frm_SearchWorkType
             ShowData()
 
         ElseIf e.Button.Tag = "HELP" Then
-            API.ShowHelp("gen_form")
+            API.ShowHelp("Gen_Form")
         ElseIf e.Button.Tag = "CLOSE" Then
             Me.Close()
         End If

@@ -196,7 +196,7 @@ namespace Janus.Windows.GridEX
             var type = c.Prop == null ? null : Nullable.GetUnderlyingType(c.Prop.PropertyType) ?? c.Prop.PropertyType;
             DataGridViewColumn v;
             if (c.ColumnType == ColumnType.Image) v = new DataGridViewImageColumn { DefaultCellStyle = { NullValue = null } };
-            else if (c.HasValueList) v = new DataGridViewComboBoxColumn { DataSource = c.ValueList.ToList(), ValueMember = "Value", DisplayMember = "Text" };
+            else if (c.HasValueList) v = new DataGridViewComboBoxColumn { CellTemplate = new ValueListCell(), DataSource = c.ValueList.ToList(), ValueMember = "Value", DisplayMember = "Text" };
             else if (c.ButtonText != null) v = new DataGridViewButtonColumn();
             else if (type == typeof(bool)) v = new DataGridViewCheckBoxColumn();
             else v = new DataGridViewTextBoxColumn();
@@ -264,6 +264,11 @@ namespace Janus.Windows.GridEX
                 e.Value = info != null && il != null && info.ImageIndex >= 0 && info.ImageIndex < il.Images.Count ? il.Images[info.ImageIndex] : null;
                 e.FormattingApplied = true;
             }
+            else if (c.HasValueList && c.ValueList.FirstOrDefault(i => Same(i.Value, e.Value)) is GridEXValueListItem item)
+            {
+                e.Value = item.Text;
+                e.FormattingApplied = true;
+            }
             else if (c.ButtonText != null && (IsNull(e.Value) || e.Value as string == ""))
             {
                 e.Value = c.ButtonText;
@@ -279,6 +284,13 @@ namespace Janus.Windows.GridEX
             if (row.Tag == null) return;
             try { c.Prop.SetValue(row.Tag, row.Cells[e.ColumnIndex].Value ?? (row.Tag is DataRowView ? DBNull.Value : null)); }
             catch (Exception ex) when (ex is ArgumentException || ex is InvalidCastException || ex is FormatException) { }
+        }
+
+        // A value list takes typed text unless LimitToList.
+        protected override void OnEditingControlShowing(DataGridViewEditingControlShowingEventArgs e)
+        {
+            base.OnEditingControlShowing(e);
+            if (e.Control is ComboBox cb) cb.DropDownStyle = ((GridEXColumn)CurrentCell.OwningColumn.Tag).LimitToList ? ComboBoxStyle.DropDownList : ComboBoxStyle.DropDown;
         }
 
         protected override void OnCellContentClick(DataGridViewCellEventArgs e)
@@ -312,5 +324,13 @@ namespace Janus.Windows.GridEX
             FindForm().AcceptButton.PerformClick();
             return true;
         }
+    }
+
+    /// A value-list cell: the chosen item's text is parsed back to its Value (Mono's combo cell would keep the text);
+    /// text that matches no item stays as typed.
+    class ValueListCell : DataGridViewComboBoxCell
+    {
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter) =>
+            ((GridEXColumn)OwningColumn.Tag).ValueList.FirstOrDefault(i => i.Text == formattedValue as string)?.Value ?? formattedValue;
     }
 }

@@ -12,46 +12,86 @@ Public Class ReportTests
         Dim u As String = Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim s1 As Integer = BR_WorkSource.Save_Data(New Table_TwoFields With {.T_Descr = "Πηγή Α " & u})
         Dim s2 As Integer = BR_WorkSource.Save_Data(New Table_TwoFields With {.T_Descr = "Πηγή Β " & u})
-        ' The report file where the program looks, beside its assembly (under the runner, a shadow copy),
-        ' declares the parameter (the stand-in reads one name a line).
+        Dim id As Integer = SaveReport(u, "SELECT WSourceID, WSourceName FROM WorkSource WHERE WSourceName LIKE @Source", {"@Source", "STRING", ""})
+        Using pr As frm_Print = Preview(id, Sub(g) g.GetRow(0).Cells("@Source").Value = "Πηγή Α " & u)
+            Dim viewer As Object = Ctl(pr, "CrystalReportViewer1")
+            Assert.Equal({CObj(s1), "Πηγή Α " & u}, CType(viewer.Controls(0).DataSource, DataTable).Rows.Cast(Of DataRow)().Single().ItemArray)
+            Assert.Equal("Πηγή Α " & u, viewer.ReportSource.ParameterFields(0).CurrentValue)
+        End Using
+        Provide_Data.DeleteSqlWorkSource(s1)
+        Provide_Data.DeleteSqlWorkSource(s2)
+    End Sub
+
+    ' Values picked from the parameters' drop-down lists, as a user picks them (the grid's own editing path):
+    ' the chosen work source's ID and ΝΑΙ as 1 reach the SQL, not the items' texts.
+    <Fact>
+    Public Sub Report_ParametersPickedFromTheirLists_PassTheItemsValues()
+        TestDb.Use()
+        Dim u As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim s1 As Integer = BR_WorkSource.Save_Data(New Table_TwoFields With {.T_Descr = "Πηγή Α " & u})
+        Dim s2 As Integer = BR_WorkSource.Save_Data(New Table_TwoFields With {.T_Descr = "Πηγή Β " & u})
+        Dim w As New List(Of Integer)
+        For Each s As Integer In {s1, s2, s2}
+            w.Add(BR_WorkRequest.Save_Data(New WorkRequest With {.WSourceID = s, .WTypeID = 1, .WStatusID = 1, .WUserID = 1, .WTitle = "Θέμα", .WText = "Κείμενο", .WDateIn = Today}))
+        Next
+        Dim id As Integer = SaveReport(u, "select WorkID from WorkRequest where WSourceID = @Kat and 1 = @Yes order by WorkID",
+                                       {"@Kat", "NUMBER", "select WSourceID, WSourceName from WorkSource order by WSourceID"}, {"@Yes", "BOOLEAN", ""})
+        Using pr As frm_Print = Preview(id, Sub(g)
+                                                For Each c As String() In {({"@Kat", "Πηγή Β " & u}), ({"@Yes", "ΝΑΙ"})}
+                                                    g.CurrentCell = g.Rows(0).Cells(c(0))
+                                                    g.BeginEdit(True)
+                                                    g.EditingControl.SelectedIndex = g.EditingControl.FindStringExact(c(1))
+                                                    g.EndEdit()
+                                                Next
+                                            End Sub)
+            Assert.Equal({w(1), w(2)}, CType(Ctl(pr, "CrystalReportViewer1").Controls(0).DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))))
+        End Using
+        For Each i As Integer In w
+            Provide_Data.DeleteSqlWorkRequest(CStr(i), "")
+        Next
+        Provide_Data.DeleteSqlWorkSource(s1)
+        Provide_Data.DeleteSqlWorkSource(s2)
+    End Sub
+
+    ' A report made in frm_EditReport with a parameter for each {name, type, list SQL}; its file, where the program looks
+    ' (beside its assembly, under the runner a shadow copy), declares them (the stand-in reads one name a line).
+    Private Shared Function SaveReport(ByVal u As String, ByVal sql As String, ByVal ParamArray ps As String()()) As Integer
         Dim rpt As String = Path.Combine(Path.GetDirectoryName(GetType(frm_Print).Assembly.Location), "Reports", "rpt_" & u & ".rpt")
         Directory.CreateDirectory(Path.GetDirectoryName(rpt))
-        File.WriteAllText(rpt, "@Source")
-        Dim id As Integer
+        File.WriteAllLines(rpt, ps.Select(Function(a) a(0)))
         Using f As New frm_EditReport
             f.PreloadData()
             f.InitData(-1)
             f.Show()
-            Ctl(f, "txt_Title").Text = "Πηγές " & u
+            Ctl(f, "txt_Title").Text = "Αναφορά " & u
             Ctl(f, "txt_FileName").Text = Path.GetFileName(rpt)
-            Ctl(f, "txt_SQLQuery").Text = "SELECT WSourceID, WSourceName FROM WorkSource WHERE WSourceName LIKE @Source"
-            Ctl(f, "bt_AddParam").PerformClick()
-            Dim p As Object = Ctl(f, "grd_Parameters").GetRow(0)
-            p.Cells("Caption").Value = "Πηγή"
-            p.Cells("Name").Value = "@Source"
-            p.Cells("ParameterType").Value = "STRING"
+            Ctl(f, "txt_SQLQuery").Text = sql
+            For i As Integer = 0 To ps.Length - 1
+                Ctl(f, "bt_AddParam").PerformClick()
+                Dim p As Object = Ctl(f, "grd_Parameters").GetRow(i)
+                p.Cells("Caption").Value = ps(i)(0).Substring(1)
+                p.Cells("Name").Value = ps(i)(0)
+                p.Cells("ParameterType").Value = ps(i)(1)
+                p.Cells("SQLQuery").Value = ps(i)(2)
+            Next
             Assert.True(f.SaveRecord())
-            id = CInt(Ctl(f, "txt_ID").Text)
+            Return CInt(Ctl(f, "txt_ID").Text)
         End Using
+    End Function
 
+    ' Chooses the report in frm_SelectReport, hands the parameter grid to pSet and presses Προεπισκόπιση, deletes the
+    ' report and returns the frm_Print that opened (its viewer's grid holds the rows).
+    Private Shared Function Preview(ByVal id As Integer, ByVal pSet As Action(Of Object)) As frm_Print
         Using s As New frm_SelectReport
             s.Show()
             Dim reports As Object = Ctl(s, "grd_Reports")
             Assert.True(reports.Find(reports.RootTable.Columns("ReportID"), Janus.Windows.GridEX.ConditionOperator.Equal, id, -1, 1))
-            Ctl(s, "grd_Parameters").GetRow(0).Cells("@Source").Value = "Πηγή Α " & u
+            pSet(Ctl(s, "grd_Parameters"))
             Ctl(s, "bt_PrintPre").PerformClick()
         End Using
-        Using pr As frm_Print = Application.OpenForms.OfType(Of frm_Print)().Single()
-            Dim viewer As Control = Ctl(pr, "CrystalReportViewer1")
-            Dim rows As DataTable = viewer.Controls.OfType(Of DataGridView)().Single().DataSource
-            Assert.Equal({CObj(s1), "Πηγή Α " & u}, rows.Rows.Cast(Of DataRow)().Single().ItemArray)
-            Assert.Equal("Πηγή Α " & u, CObj(viewer).ReportSource.ParameterFields(0).CurrentValue)
-        End Using
         Provide_Data.DeleteSqlReport(CStr(id))
-        Provide_Data.DeleteSqlWorkSource(s1)
-        Provide_Data.DeleteSqlWorkSource(s2)
-        File.Delete(rpt)
-    End Sub
+        Return Application.OpenForms.OfType(Of frm_Print)().Single()
+    End Function
 
     <Fact>
     Public Sub PrintGMap_PutsAMarkerAtEachWorkRequestWithCoordinates()

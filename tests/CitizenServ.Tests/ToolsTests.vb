@@ -6,6 +6,7 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub ShowHelp_OpensThePageBesideTheProgram_WhateverTheWorkingFolder()
+        TestDb.Use()
         ' The program's own page, beside the running executable; the working folder has none.
         Dim help As String = Path.Combine(Path.GetDirectoryName(Windows.Forms.Application.ExecutablePath), "Help")
         Directory.CreateDirectory(help)
@@ -19,7 +20,13 @@ Public Class ToolsTests
         Try
             API.ShowHelp("No_Such_Topic")
             Assert.Null(shown)
-            API.ShowHelp("Gen_Form")
+            ' The toolbar's Βοήθεια in Τύποι Αιτημάτων, one of the callers of that page.
+            Using f As New frm_SearchWorkType
+                f.Show()
+                Dim tb As Windows.Forms.ToolBar = Ctl(f, "ToolBar1")
+                tb.GetType().GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb,
+                    {New Windows.Forms.ToolBarButtonClickEventArgs(tb.Buttons.Cast(Of Windows.Forms.ToolBarButton)().Single(Function(b) b.Tag = "HELP"))})
+            End Using
             Assert.NotNull(shown)
         Finally
             t.Stop()
