@@ -264,7 +264,7 @@ namespace Janus.Windows.GridEX
                 e.Value = info != null && il != null && info.ImageIndex >= 0 && info.ImageIndex < il.Images.Count ? il.Images[info.ImageIndex] : null;
                 e.FormattingApplied = true;
             }
-            else if (c.HasValueList && c.ValueList.FirstOrDefault(i => Same(i.Value, e.Value)) is GridEXValueListItem item)
+            else if (c.HasValueList && c.ItemOf(e.Value) is GridEXValueListItem item)
             {
                 e.Value = item.Text;
                 e.FormattingApplied = true;

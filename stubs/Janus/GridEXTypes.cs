@@ -93,6 +93,8 @@ namespace Janus.Windows.GridEX
         public bool HasValueList { get; set; }
         public bool LimitToList { get; set; }
         public GridEXValueListItemCollection ValueList { get; } = new GridEXValueListItemCollection();
+        /// The value-list item for a cell value, compared as is or as text.
+        internal GridEXValueListItem ItemOf(object value) => ValueList.FirstOrDefault(i => Equals(i.Value, value) || Convert.ToString(i.Value) == Convert.ToString(value));
         public SortOrder SortOrder => Table?.Grid?.SortColumn == this ? Table.Grid.SortDirection : SortOrder.None;
     }
 
@@ -193,7 +195,7 @@ namespace Janus.Windows.GridEX
             get
             {
                 var v = cell.Value;
-                if (Column.HasValueList) v = Column.ValueList.FirstOrDefault(i => Equals(i.Value, v) || Convert.ToString(i.Value) == Convert.ToString(v))?.Text ?? v;
+                if (Column.HasValueList) v = Column.ItemOf(v)?.Text ?? v;
                 return v == null || v is DBNull ? "" : Convert.ToString(v);
             }
             set => cell.Value = value;
