@@ -8,7 +8,8 @@ Module modMain
 
         ' Mid is 1-based. With args ("|", "abc"), "|" is at index 0, so App becomes "abc" from
         ' character 1.
-        If Array.IndexOf(CmdArgs, "|") >= 0 Then [Global].App = Mid(CmdArgs(1), Array.IndexOf(CmdArgs, "|") + 1)
+        Dim markerIdx As Integer = Array.IndexOf(CmdArgs, "|")
+        If markerIdx >= 0 AndAlso markerIdx + 1 < CmdArgs.Length Then [Global].App = Mid(CmdArgs(markerIdx + 1), 1)
 
         System.Windows.Forms.Application.Run(New Form1())
 
