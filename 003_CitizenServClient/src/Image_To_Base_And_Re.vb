@@ -38,6 +38,7 @@ Public Class Image_To_Base_And_Re
     Dim Descr As String
     Dim File_Type As String
     Dim ds As DataSet
+    Dim Is_Loading As Boolean = False
 
     Dim currentPosition As Integer = 0
     Dim intMax As Integer = 0
@@ -106,8 +107,8 @@ Public Class Image_To_Base_And_Re
     Private Sub SaveToDB()
         ' Adds the chosen file as bytes. Nothing is inserted unless TextBox1 names an existing
         ' file.
-        Dim conn As SqlConnection = GetNewConnection
         If Tb_Name Is Nothing Or TextBox1.Text = "" Or Not File.Exists(TextBox1.Text) Then Exit Sub   'ΕΛΕΓΧΟΣ εαν υπαρχει brouse
+        Dim conn As SqlConnection = GetNewConnection
         Me.Cursor = Cursors.WaitCursor
         Dim fs As New FileStream(TextBox1.Text, FileMode.Open)                                        'Διαβάζει τον Δυαδικό 
         Dim br As BinaryReader = New BinaryReader(fs)                                        'αριθμό Bytes του αρχείου 
@@ -187,9 +188,9 @@ Public Class Image_To_Base_And_Re
         Try
             If sender.name = "PDF" Then                                                 'ΕΛΕΓΧΟΣ ΕΑΝ ΕΙΝΑΙ PDF... ΑΝΑΛΟΓΑ...            
                 If ds.Tables(0).Rows(sender.tabindex)("File_Path") Is DBNull.Value Then
-                    ' Every preview from the database reuses the same temp name, so each one
-                    ' overwrites the last.
-                    Load_Arhive = WinTemp_Folder & "\PPP_777.pdf"
+                    ' Each PDF preview from the database gets its own temp name, so an open
+                    ' viewer does not block the next one.
+                    Load_Arhive = WinTemp_Folder & "\PPP_777_" & System.Guid.NewGuid().ToString("N") & ".pdf"
                     Dim aFile As New FileStream(Load_Arhive, FileMode.Create, FileAccess.Write)
                     aFile.Write(binImage, 0, binImage.Length)
                     aFile.Close()
@@ -290,6 +291,7 @@ Public Class Image_To_Base_And_Re
         Dim Has_Error As Boolean
         ' Αν το panell εχει προειγουμως foto  θα ακυρωθούν
         If Panel1.Controls.Count > 0 Then Panel1.Controls.Clear()
+        Is_Loading = True
 
         Try
             For i = 0 To ds.Tables(0).Rows.Count - 1
@@ -300,7 +302,7 @@ Public Class Image_To_Base_And_Re
                     binImage = ds.Tables(0).Rows(i)("BinFile")                   'warning μετατραπης απο system.object στο system.byte[]
                 Else
                     If File.Exists(ds.Tables(0).Rows(i)("File_Path")) Then
-                        Dim fs As New FileStream(ds.Tables(0).Rows(i)("File_Path"), FileMode.Open)     'Διαβάζει τον Δυαδικό 
+                        Dim fs As New FileStream(ds.Tables(0).Rows(i)("File_Path"), FileMode.Open, FileAccess.Read)     'Διαβάζει τον Δυαδικό 
                         Dim br As BinaryReader = New BinaryReader(fs)                                   'αριθμό Bytes του αρχείου 
                         binImage = br.ReadBytes(fs.Length)
                         fs.Close()
@@ -420,6 +422,8 @@ Public Class Image_To_Base_And_Re
 
         Catch ex As Exception
             Throw (ex)
+        Finally
+            Is_Loading = False
         End Try
 
     End Sub
@@ -473,6 +477,7 @@ Public Class Image_To_Base_And_Re
     ''' equal to "".
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        If Is_Loading Then Exit Sub
         StBar.Text = ""
         If TabControl1.SelectedIndex = 2 Or FT_TableName = "" Then Exit Sub
         If Not ds Is Nothing Then
@@ -601,15 +606,18 @@ Public Class Image_To_Base_And_Re
 
                 Dim fs As New FileStream(File_Name, FileMode.Open)                           'Διαβάζει τον Δυαδικό 
                 Dim br As BinaryReader = New BinaryReader(fs)                                'αριθμό Bytes του αρχείου 
+                Try
                 If File_Name.ToLower().EndsWith("pdf") OrElse File_Name.ToLower().EndsWith("doc") Then           'ΕΛΕΓΧΟΣ ΕΑΝ ΕΙΝΑΙ PDF
                 Else
-                    imgSave.Image = System.Drawing.Image.FromStream(fs)
+                    imgSave.Image = System.Drawing.Image.FromStream(New MemoryStream(br.ReadBytes(CInt(fs.Length))))
                     imgSave.Refresh()
                     DisplayScrollBars()
                     SetScrollBarValues()   'OK
                 End If
+                Finally
                 br.Close()     ' ΕΛΕΥΘΕΡΩΣΗ ΔΕΣΜΕΥΜΕΝΗΣ ΜΝΗΜΗΣ ΓΙΑ ΣΥΓΧΡΟΝΟ ΑΝΟΙΓΜΑ ΠΕΡΔΙΣΜΕΝΟ ΑΡΧΕΙΟ
                 fs.Close()     ' ΕΛΕΥΘΕΡΩΣΗ ΔΕΣΜΕΥΜΕΝΗΣ ΜΝΗΜΗΣ ΓΙΑ ΣΥΓΧΡΟΝΟ ΑΝΟΙΓΜΑ ΠΕΡΔΙΣΜΕΝΟ ΑΡΧΕΙΟ
+                End Try
             End If
 
         Catch ex As Exception
@@ -647,13 +655,14 @@ Public Class Image_To_Base_And_Re
     ''' </summary>
     Private Sub HandleScroll(ByVal sender As Object, ByVal se As System.Windows.Forms.ScrollEventArgs) Handles VScrollBar2.Scroll, HScrollBar2.Scroll
 
-        Dim canvas As Graphics = imgSave.CreateGraphics
+        Using canvas As Graphics = imgSave.CreateGraphics
 
         canvas.DrawImage(imgSave.Image, _
             New Rectangle(0, 0, imgSave.Right - VScrollBar2.Width, imgSave.Bottom - HScrollBar2.Height), _
             New Rectangle(HScrollBar2.Value, VScrollBar2.Value, _
             imgSave.Right - VScrollBar2.Width, imgSave.Bottom - HScrollBar2.Height), _
             GraphicsUnit.Pixel)
+        End Using
 
         imgSave.Update()
 
@@ -737,15 +746,23 @@ Public Class Image_To_Base_And_Re
             ' A missing scan file throws here, outside any Try.
             Dim fs As New FileStream(TextBox1.Text, FileMode.Open)                           'Διαβάζει τον Δυαδικό 
             Dim br As BinaryReader = New BinaryReader(fs)                                'αριθμό Bytes του αρχείου 
+            Try
             If TextBox1.Text.ToLower().EndsWith("pdf") OrElse TextBox1.Text.ToLower().EndsWith("doc") Then           'ΕΛΕΓΧΟΣ ΕΑΝ ΕΙΝΑΙ PDF
             Else
-                imgSave.Image = System.Drawing.Image.FromStream(fs)
+                imgSave.Image = System.Drawing.Image.FromStream(New MemoryStream(br.ReadBytes(CInt(fs.Length))))
                 imgSave.Refresh()
                 DisplayScrollBars()
                 SetScrollBarValues()   'OK
             End If
+            Catch ex As Exception
+                MessageBox.Show("Αδύνατο άνοιγμα αρχείου." & vbCrLf _
+                            & "[" & ex.Message & "]", "Σφάλμα ανάγνωσης...", _
+                            MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            Finally
             br.Close()     ' ΕΛΕΥΘΕΡΩΣΗ ΔΕΣΜΕΥΜΕΝΗΣ ΜΝΗΜΗΣ ΓΙΑ ΣΥΓΧΡΟΝΟ ΑΝΟΙΓΜΑ ΠΕΡΔΙΣΜΕΝΟ ΑΡΧΕΙΟ
             fs.Close()     ' ΕΛΕΥΘΕΡΩΣΗ ΔΕΣΜΕΥΜΕΝΗΣ ΜΝΗΜΗΣ ΓΙΑ ΣΥΓΧΡΟΝΟ ΑΝΟΙΓΜΑ ΠΕΡΔΙΣΜΕΝΟ ΑΡΧΕΙΟ
+            End Try
 
         End If
 
@@ -836,9 +853,9 @@ Public Class Image_To_Base_And_Re
     ''' </summary>
     Private Sub ubt_SaveFilePathDB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ubt_SaveFilePathDB.Click
 
-        Dim conn As SqlConnection = GetNewConnection
         ' Dir returns "" when nothing matches, so a missing file ends the click with no message.
         If Tb_Name Is Nothing Or TextBox1.Text = "" Or Dir(TextBox1.Text) = "" Then Exit Sub
+        Dim conn As SqlConnection = GetNewConnection
         Me.Cursor = Cursors.WaitCursor
         Dim cmd As New SqlClient.SqlCommand
 
@@ -906,8 +923,12 @@ Public Class Image_To_Base_And_Re
 
         If Dir(Windows.Forms.Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl") <> "" Then
             Dim stream1 As Stream = File.OpenRead(Windows.Forms.Application.StartupPath & "\1032\" & CitizenServ.DAL.Globals.UserName & "_SaveDigitalFiles.gxl")
-            GridEX1.LoadLayoutFile(stream1)
-            stream1.Close()
+            Try
+                GridEX1.LoadLayoutFile(stream1)
+            Catch ex As Exception
+            Finally
+                stream1.Close()
+            End Try
 
             ' Only when column 0 is hidden and still listed are all hidden columns taken out of
             ' the field chooser.
@@ -1054,6 +1075,7 @@ Public Class Image_To_Base_And_Re
     ''' </summary>
     Private Sub ubt_Scanner_App_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Scanner_App.Click
         Dim processengine As New System.Diagnostics.Process
+        Dim Is_Running As Boolean = False
 
         Try
             ' The remembered name exists only after a start from this control.
@@ -1061,16 +1083,19 @@ Public Class Image_To_Base_And_Re
                 If System.Diagnostics.Process.GetProcessesByName(Scanner_ProccessName).Length = 1 Then
                     processengine = System.Diagnostics.Process.GetProcessesByName(Scanner_ProccessName)(0)
                     BringWindowToTop(processengine.MainWindowHandle)
+                    Is_Running = True
                 End If
 
             End If
 
             'Εαν προυπάρχει ... κανε το foucus με API
 
+            If Not Is_Running Then
             processengine = Process.Start(AppScanner_Path)
             ' Process.Start returns Nothing when it does not start a new process; the next line
             ' then throws and the message box is shown.
             Scanner_ProccessName = processengine.ProcessName
+            End If
             TextBox1.Text = Temp_ScannerFile
             txt_Name.Text = Descr
             bt_Find.Enabled = False
