@@ -70,6 +70,17 @@ Public Class Prirovo_Banner
         If Start_Disposing = False Then lbl_News_Str.Text = pLabel_Value
     End Sub
 
+    Private Sub Set_Scroll_Menu()
+        If Visit_URL <> "" Then
+            If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
+            Me.ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", AddressOf Me.Control_BannerScroll)
+            Me.ContxtMenu_Banner.MenuItems.Add("Επίσκεψη Δικτυακού Τόπου", AddressOf Me.Control_BannerScroll)
+        Else
+            If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
+            Me.ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", AddressOf Me.Control_BannerScroll)
+        End If
+    End Sub
+
     Private Sub Scroll_News()
 
         Dim ThreadMessage As String
@@ -82,7 +93,6 @@ Public Class Prirovo_Banner
         ThreadMessage = News_Str
 
         If Not (th.ThreadState = Threading.ThreadState.Stopped) Then
-            th.Abort()
             th.Join()
         End If
 
@@ -97,14 +107,7 @@ Public Class Prirovo_Banner
                 Visit_URL = ""
             End If
 
-            If Visit_URL <> "" Then
-                If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
-                Me.ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", AddressOf Me.Control_BannerScroll)
-                Me.ContxtMenu_Banner.MenuItems.Add("Επίσκεψη Δικτυακού Τόπου", AddressOf Me.Control_BannerScroll)
-            Else
-                If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
-                Me.ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", AddressOf Me.Control_BannerScroll)
-            End If
+            Me.Invoke(New MethodInvoker(AddressOf Set_Scroll_Menu))
 
             pLabel_Value = ""
             Set_ThreadSafe_Value()
@@ -112,13 +115,13 @@ Public Class Prirovo_Banner
             Set_ThreadSafe_Value()
             ' Invoke waits for the UI thread, so the label already holds the 127 spaces and
             ' Str_Len is 127.
-            Str_Len = lbl_News_Str.Text.Length
+            Str_Len = pLabel_Value.Length
 
             For current = 1 To ThreadMessage.Length
                 ' Each tick drops the first label character and appends the next message
                 ' character, so the label stays 127 characters wide and the text moves left one
                 ' character every 110 ms.
-                pLabel_Value = Mid(lbl_News_Str.Text, 2) & Mid(ThreadMessage, current, 1)
+                pLabel_Value = Mid(pLabel_Value, 2) & Mid(ThreadMessage, current, 1)
                 Set_ThreadSafe_Value()
                 System.Threading.Thread.Sleep(110)
 
@@ -128,7 +131,7 @@ Public Class Prirovo_Banner
                 If current = ThreadMessage.Length Then
                     current = 0
                     For count = 1 To Str_Len
-                        pLabel_Value = Mid(lbl_News_Str.Text, 2) & " "
+                        pLabel_Value = Mid(pLabel_Value, 2) & " "
                         Set_ThreadSafe_Value()
                         System.Threading.Thread.Sleep(110)
                     Next
@@ -258,7 +261,10 @@ Public Class Prirovo_Banner
 
         ' Runs on the worker thread, so the timer is restarted on the UI thread. Until then it
         ' stays stopped, so downloads never overlap.
-        Me.BeginInvoke(New MethodInvoker(AddressOf Start_Timer))
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf Start_Timer))
+        Catch ex As Exception
+        End Try
 
     End Sub
 
