@@ -6,7 +6,7 @@ Public Class SendMail
     Public s_Attachments As New DataTable("Attachments")
     Dim f_SendTo As String
     Dim f_From As String
-    Dim f_Priority As String
+    Dim f_Priority As System.Net.Mail.MailPriority
     Dim f_CC As String
     Public Outlook_Mail As Boolean
 
@@ -123,6 +123,15 @@ Public Class SendMail
             objMessage.Subject = f_Subject
             objMessage.TextBody = f_Body
             objMessage.CC = f_CC
+            Select Case f_Priority
+                Case System.Net.Mail.MailPriority.High
+                    objMessage.Fields.Item("urn:schemas:httpmail:importance").Value = CDO.CdoImportanceValues.cdoHigh
+                Case System.Net.Mail.MailPriority.Low
+                    objMessage.Fields.Item("urn:schemas:httpmail:importance").Value = CDO.CdoImportanceValues.cdoLow
+                Case Else
+                    objMessage.Fields.Item("urn:schemas:httpmail:importance").Value = CDO.CdoImportanceValues.cdoNormal
+            End Select
+            objMessage.Fields.Update()
             objMessage.Send()
         Else
             Dim objOutlook As New Microsoft.Office.Interop.Outlook.Application
@@ -153,6 +162,14 @@ Public Class SendMail
             objMyMail.Subject = f_Subject
             objMyMail.Body = f_Body
             objMyMail.CC = f_CC
+            Select Case f_Priority
+                Case System.Net.Mail.MailPriority.High
+                    objMyMail.Importance = Microsoft.Office.Interop.Outlook.OlImportance.olImportanceHigh
+                Case System.Net.Mail.MailPriority.Low
+                    objMyMail.Importance = Microsoft.Office.Interop.Outlook.OlImportance.olImportanceLow
+                Case Else
+                    objMyMail.Importance = Microsoft.Office.Interop.Outlook.OlImportance.olImportanceNormal
+            End Select
             objMyMail.Send()
         End If
 

@@ -31,6 +31,7 @@ namespace ADODB
 namespace CDO
 {
     public enum CdoSendUsing { cdoSendUsingPickup = 1, cdoSendUsingPort = 2 }
+    public enum CdoImportanceValues { cdoLow = 0, cdoNormal = 1, cdoHigh = 2 }
 
     public class Configuration
     {
@@ -43,6 +44,8 @@ namespace CDO
         readonly List<string> attachments = new List<string>();
 
         public Configuration Configuration { get; set; } = new Configuration();
+        /// The message's own fields; urn:schemas:httpmail:importance sets the mail's priority.
+        public ADODB.Fields Fields { get; } = new ADODB.Fields();
         public string From { get; set; } = "";
         public string To { get; set; } = "";
         public string CC { get; set; } = "";
@@ -60,6 +63,14 @@ namespace CDO
                 foreach (var a in (To ?? "").Split(',', ';')) if (a.Trim() != "") msg.To.Add(a.Trim());
                 foreach (var a in (CC ?? "").Split(',', ';')) if (a.Trim() != "") msg.CC.Add(a.Trim());
                 foreach (var a in attachments) msg.Attachments.Add(new Attachment(a));
+                var importance = Fields["urn:schemas:httpmail:importance"].Value;
+                if (importance != null)
+                    msg.Priority = (CdoImportanceValues)Convert.ToInt32(importance) switch
+                    {
+                        CdoImportanceValues.cdoHigh => MailPriority.High,
+                        CdoImportanceValues.cdoLow => MailPriority.Low,
+                        _ => MailPriority.Normal
+                    };
                 var pickup = F("smtpserverpickupdirectory");
                 var sendUsing = Configuration.Fields[Schema + "sendusing"].Value;
                 if (sendUsing != null && Convert.ToInt32(sendUsing) == (int)CdoSendUsing.cdoSendUsingPickup && pickup != "")

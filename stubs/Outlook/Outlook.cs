@@ -10,6 +10,7 @@ using System.Net.Mail;
 namespace Microsoft.Office.Interop.Outlook
 {
     public enum OlItemType { olMailItem = 0 }
+    public enum OlImportance { olImportanceLow = 0, olImportanceNormal = 1, olImportanceHigh = 2 }
 
     public class Application
     {
@@ -43,6 +44,7 @@ namespace Microsoft.Office.Interop.Outlook
         public string Subject { get; set; } = "";
         public string Body { get; set; } = "";
         public Attachments Attachments { get; } = new Attachments();
+        public OlImportance Importance { get; set; } = OlImportance.olImportanceNormal;
 
         public void Send()
         {
@@ -55,6 +57,7 @@ namespace Microsoft.Office.Interop.Outlook
                 foreach (var a in (To ?? "").Split(',', ';')) if (a.Trim() != "") msg.To.Add(a.Trim());
                 foreach (var a in (CC ?? "").Split(',', ';')) if (a.Trim() != "") msg.CC.Add(a.Trim());
                 foreach (var f in Attachments.Files) msg.Attachments.Add(new Attachment(f));
+                msg.Priority = Importance == OlImportance.olImportanceHigh ? MailPriority.High : Importance == OlImportance.olImportanceLow ? MailPriority.Low : MailPriority.Normal;
                 smtp.Send(msg);
             }
         }
