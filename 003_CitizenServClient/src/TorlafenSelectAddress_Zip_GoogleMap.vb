@@ -146,6 +146,7 @@ Public Class TorlafenSelectAddress_Zip_GoogleMap
             cmb_AddrRoad.SelectAll()
             cmb_AddrRoad.Focus()
         End If
+        xControlFind.Dispose()
     End Sub
 
     Private Sub cmb_AddrRoad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmb_AddrRoad.KeyDown
@@ -268,6 +269,7 @@ Public Class TorlafenSelectAddress_Zip_GoogleMap
                 RaiseEvent GMap_Select()
             End If
         End If
+        xGMapForm.Dispose()
     End Sub
 
 End Class
