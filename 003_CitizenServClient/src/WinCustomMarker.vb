@@ -30,10 +30,11 @@ Class customMarkerWithRect
 
     Public Overrides Sub OnRender(ByVal g As System.Drawing.Graphics)
 
-        Dim mRectBorder As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Red, 5)
+        Using mRectBorder As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Red, 5)
         ' The border shares the image's bounds and is drawn first, so the image covers the inside
         ' of the border.
         g.DrawRectangle(mRectBorder, New System.Drawing.Rectangle(LocalPosition.X - 15, LocalPosition.Y - 30, img.Width, img.Height))
+        End Using
         g.DrawImageUnscaledAndClipped(img, New System.Drawing.Rectangle(LocalPosition.X - 15, LocalPosition.Y - 30, img.Width, img.Height))
 
     End Sub
