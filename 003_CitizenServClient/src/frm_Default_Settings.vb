@@ -227,6 +227,8 @@ Public Class frm_Default_Settings
     ''' </summary>
     Private Sub cmb_Dep_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_Dep.Enter
 
+        Dim prevDep As Object = Me.cmb_Dep.SelectedValue
+
         Dim mycn As New SqlClient.SqlConnection(Prot_ConString)
         Dim mydata As SqlClient.SqlDataAdapter = Nothing
         Dim myds As New DataSet
@@ -245,6 +247,7 @@ Public Class frm_Default_Settings
                         Me.cmb_Dep.DataSource = myds.Tables(0)
                         Me.cmb_Dep.DisplayMember = "Dep_Descr"
                         Me.cmb_Dep.ValueMember = "Dep_ID"
+                        RestoreDep(prevDep)
                     Else
                         myds = New DataSet
                         mydata = New SqlClient.SqlDataAdapter("select Dep_ID, Dep_Descr from Prot_Department", mycn)
@@ -255,6 +258,7 @@ Public Class frm_Default_Settings
                                 Me.cmb_Dep.DataSource = myds.Tables(0)
                                 Me.cmb_Dep.DisplayMember = "Dep_Descr"
                                 Me.cmb_Dep.ValueMember = "Dep_ID"
+                                RestoreDep(prevDep)
 
                             Else
                                 Me.cmb_Dep.DataSource = Nothing
@@ -276,6 +280,12 @@ Public Class frm_Default_Settings
                 End If
             End Try
         End If
+    End Sub
+
+    Private Sub RestoreDep(ByVal prevDep As Object)
+        If prevDep Is Nothing Then Exit Sub
+        Me.cmb_Dep.SelectedValue = prevDep
+        If Me.cmb_Dep.SelectedIndex = -1 AndAlso Me.cmb_Dep.Items.Count > 0 Then Me.cmb_Dep.SelectedIndex = 0
     End Sub
 
     ''' <summary>
