@@ -170,6 +170,8 @@ Public Class frm_EditParamsOTA
                 txt_MailDimou.Text = txt_MailDimou.Text
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Me.Button1.Enabled = False
         End Try
 
     End Sub
