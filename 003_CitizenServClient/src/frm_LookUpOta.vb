@@ -86,6 +86,7 @@ Public Class frm_LookUpOta
             RetOtaDescr = GridEX1.GetRow.Cells("OtaDescr").Value
             RetOtaID = GridEX1.GetRow.Cells("OtaID").Value
             RetNomosDescr = GridEX1.GetRow.Cells("NomosDescr").Value
+            RetNomosID = GridEX1.GetRow.Cells("NomosID").Value
 
             DialogResult = DialogResult.OK
             Me.Close()
