@@ -36,7 +36,7 @@ Partial Public Class frm_LookUp
                 GridEX1.RootTable.Columns(1).DataMember = "ACatDescr"
                 GridEX1.RootTable.Columns(1).CellToolTip = Janus.Windows.GridEX.CellToolTip.TrimmedText
                 GridEX1.RootTable.Columns(1).Width = 180
-                GridEX1.RootTable.Columns.Add("Υπηρεσία")
+                If GridEX1.RootTable.Columns.Count < 3 Then GridEX1.RootTable.Columns.Add("Υπηρεσία")
                 GridEX1.RootTable.Columns(2).DataMember = "WDeptName"
                 GridEX1.RootTable.Columns(2).CellToolTip = Janus.Windows.GridEX.CellToolTip.TrimmedText
                 GridEX1.RootTable.Columns(2).Width = 200
@@ -248,6 +248,8 @@ Partial Public Class frm_LookUp
                             GridEX1.DataSource = Nothing
                         End If
                     Catch ex As Exception
+                        GridEX1.DataSource = Nothing
+                        Throw
                     End Try
                 Case "WorkSource"
                     Dim ArrRes As Table_TwoFieldsCollection = Load_Data.LoadAll_WorkSource_FromDb("", txt_Filter.Text, -1)
@@ -414,13 +416,13 @@ Partial Public Class frm_LookUp
                 frm.InitData(-1)
                 frm.txt_Descr.Text = txt_Filter.Text
                 frm.ShowDialog()
-                Init("Aitisi_Eidos", txt_Filter.Text, False)
+                Init("Aitisi_Eidos", txt_Filter.Text, False, sParam)
             Case "SubFolder"
                 Dim frm As New frm_EditSubFolder
                 frm.InitData(-1)
                 frm.txt_Descr.Text = txt_Filter.Text
                 frm.ShowDialog()
-                Init("SubFolder", txt_Filter.Text, False)
+                Init("SubFolder", txt_Filter.Text, False, sParam)
             Case "WorkType"
                 Dim frm As New frm_EditWorkType
                 frm.InitData(-1)
