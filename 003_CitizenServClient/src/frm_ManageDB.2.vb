@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Configuration
 Imports System.Security.Cryptography
 Imports System.Text
+Imports System.Text.RegularExpressions
 Imports CitizenServ.DAL
 Imports CitizenServ.Objects
 Imports System.Data.OleDb
@@ -81,6 +82,7 @@ Partial Public Class frm_ManageDB
 
         Try
 
+            Try
             '' For UpDates
             If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\Update.lfw") Then
                 txt_User_Update.Text = Globals.UserName
@@ -90,7 +92,7 @@ Partial Public Class frm_ManageDB
                 ' S_ID doubles as the database version number, and scripts are ordered ascending
                 ' so they apply in sequence. The version and App_ID are numbers concatenated into
                 ' the text.
-                SQL = "select * from Scripts where S_ID > " & Globals.Database_Ver & " and S_Data = -1 and (S_Statement <> '' or S_Statement is not Null) and S_App_ID = " & Globals.App_ID & " order by S_ID asc"
+                SQL = "select * from Scripts where S_ID > " & Globals.Database_Ver & " and S_Data = -1 and (S_Statement <> '' and S_Statement is not Null) and S_App_ID = " & Globals.App_ID & " order by S_ID asc"
                 myOleDbDataAdapter = New System.Data.OleDb.OleDbDataAdapter(SQL, aOleDbConnection)
                 myOleDbDataAdapter.Fill(ds)
                 myOleDbDataAdapter.Dispose()
@@ -177,6 +179,9 @@ Partial Public Class frm_ManageDB
                 f_Reconstruct = False
                 f_UpDate = False
             End If
+            Catch ex As Exception
+                ErrorProvider1.SetError(Lbl_Info, ex.Message)
+            End Try
 
             SQL = Globals.ConString
             V = Split(SQL, ";")
@@ -307,10 +312,10 @@ Partial Public Class frm_ManageDB
                         If S_Type <> "" And S_Type <> "GoTo_S_ID" Then ProgressBar2.Maximum = myDataset.Tables(0).Rows.Count
                         For i1 = 0 To myDataset.Tables(0).Rows.Count - 1
                             ' Column 1 holds the statement text and column 0 the S_ID, so the
-                            ' "select *" queries depend on that column order. Each "GO" ends a
+                            ' "select *" queries depend on that column order. Each whole-word "GO" ends a
                             ' batch. Leading whitespace left by the split is trimmed, and empty
                             ' pieces are skipped.
-                            Comands = Split(myDataset.Tables(0).Rows(i1).Item(1), "GO")
+                            Comands = Regex.Split(CStr(myDataset.Tables(0).Rows(i1).Item(1)), "\bGO\b")
                             For i2 = 0 To Comands.Length - 1
                                 Comands(i2) = Comands(i2).TrimStart()
                                 If Comands(i2) <> "" Then Globals.SetDataSet(Comands(i2))
@@ -331,7 +336,7 @@ Partial Public Class frm_ManageDB
                         For i = 0 To ds.Tables(0).Rows.Count - 1
                             ProgressBar1.Maximum = ds.Tables(0).Rows.Count
                             Curr_S_ID = ds.Tables(0).Rows(i).Item(0)
-                            Comands = Split(ds.Tables(0).Rows(i).Item(1), "GO")
+                            Comands = Regex.Split(CStr(ds.Tables(0).Rows(i).Item(1)), "\bGO\b")
                             For j = 0 To Comands.Length - 1
                                 Comands(j) = Comands(j).TrimStart()
                                 If Comands(j) <> "" Then
@@ -374,8 +379,8 @@ Partial Public Class frm_ManageDB
             If S_Type <> "" And S_Type <> "Only_Importants" And S_Type <> "GoTo_S_ID" Then
                 lbl_Reconst_Info.Font = New Drawing.Font("Microsoft Sans Serif", 8, FontStyle.Italic)
                 lbl_Reconst_Info.ForeColor = Color.Red
-                lbl_Reconst_Info.Text = "Πρόβλημα Ανακατασκευής: " & vbCrLf & " Error #" & i + 1 & " - " & j + 1
-            ElseIf S_Type = "GoTo_S_ID" Then
+                lbl_Reconst_Info.Text = "Πρόβλημα Ανακατασκευής: " & vbCrLf & " Error #" & i1 + 1 & " - " & i2 + 1
+            ElseIf S_Type = "GoTo_S_ID" AndAlso myDataset.Tables.Count > 0 Then
                 ' Reports the S_ID of the jumped-to script and the 1-based number of the failing
                 ' batch within it.
                 ErrorProvider1.SetError(Lbl_Info, " Error #" & myDataset.Tables(0).Rows(i1).Item(0) & " - " & i2 + 1 & vbCrLf & "[" & ex.Message & "]")
