@@ -44,7 +44,6 @@ Partial Public Class frm_ManageDB
                 Else
                     IN_Res = True
                 End If
-                IN_Res = True
             Catch ex As Exception
                 IN_Res = False
             End Try
