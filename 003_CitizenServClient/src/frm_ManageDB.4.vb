@@ -191,14 +191,14 @@ Partial Public Class frm_ManageDB
                 If UCase(IIf(txt_SaveTo_Path.Text.EndsWith("\"), txt_SaveTo_Path.Text, txt_SaveTo_Path.Text & "\") & Path.GetFileName(sLocalBak)) <> UCase("\\" & strServer & "\" & strSharePath & "\" & Path.GetFileName(sLocalBak)) Then
                     Try
                         File.Copy("\\" & strServer & "\" & strSharePath & "\" & Path.GetFileName(sLocalBak), IIf(txt_SaveTo_Path.Text.EndsWith("\"), txt_SaveTo_Path.Text, txt_SaveTo_Path.Text & "\") & Path.GetFileName(sLocalBak))
+
+                        Try
+                            File.Delete("\\" & strServer & "\" & strSharePath & "\" & Path.GetFileName(sLocalBak))
+                        Catch exDel As Exception
+
+                        End Try
                     Catch ex As Exception
                         MessageBox.Show("Το Αντίγραφο θα το βρείτε στον κοινόχρηστο φάκελο '" & strSharePath & "' στον SQL Server, υπολογιστής " & strServer & "." & vbNewLine & "[" & ex.Message & "]", "Αδύνατη Mετακίνηση Αντίγραφου στον Τοπικό Φάκελο...", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    End Try
-
-                    Try
-                        File.Delete("\\" & strServer & "\" & strSharePath & "\" & Path.GetFileName(sLocalBak))
-                    Catch ex As Exception
-
                     End Try
                 End If
             End If
