@@ -144,7 +144,7 @@ Partial Public Class frm_ManageDB
             oCmd.Connection = oConn
 
             Str_State = "Βήμα 2 από 3: Κλείσιμο συνδέσεων σε Βάση Δεδομένων..."
-            Set_State()
+            Me.Invoke(New MethodInvoker(AddressOf Set_State))
             Windows.Forms.Application.DoEvents()
 
             ' Kills every session on the target database in ascending spid order. Each pass takes
@@ -155,7 +155,7 @@ Partial Public Class frm_ManageDB
                     "where dbid = db_id(@dbname)" & vbCrLf & _
                     "while @spid is not Null" & vbCrLf & _
                     "Begin" & vbCrLf & _
-                    "execute('KILL ' + @spid)" & vbCrLf & _
+                    "execute('KILL ' + cast(@spid as varchar(10)))" & vbCrLf & _
                     "select @spid = min(spid) from sysprocesses" & vbCrLf & _
                     "where dbid = db_id(@dbname) AND spid > @spid" & vbCrLf & _
                     "End"
@@ -167,7 +167,7 @@ Partial Public Class frm_ManageDB
             oCmd.ExecuteNonQuery()
 
             Str_State = "Βήμα 3 από 3: Επαναφορά Βάσης από Αντίγραφο Ασφαλείας..."
-            Set_State()
+            Me.Invoke(New MethodInvoker(AddressOf Set_State))
             Windows.Forms.Application.DoEvents()
 
             ' When the server runs on another machine, the backup file must be readable from that
@@ -195,8 +195,8 @@ Partial Public Class frm_ManageDB
                 Next oReturn
 
                 If Flag_Share = False Then
-                    MessageBox.Show("Δεν υπάρχει κοινόχρηστος φάκελος 'Share' στον" & vbCrLf & _
-                                    "υπολογιστή του SQL Server, υπολογιστής " & SQLServerMachineName, "Αδύνατη Επαναφορά Βάσης...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Throw New Exception("Δεν υπάρχει κοινόχρηστος φάκελος 'Share' στον" & vbCrLf & _
+                                    "υπολογιστή του SQL Server, υπολογιστής " & SQLServerMachineName)
 
                 ElseIf UCase(Bak_Path).StartsWith("\\" & UCase(SQLServerMachineName)) = False Then
 
@@ -204,19 +204,19 @@ Partial Public Class frm_ManageDB
                     ' \\machine\<last folder of the share path>\file. With Share_Path
                     ' "D:\Data\Share" and "C:\Bak\city.bak", the copy goes to \\SRV\Share\city.bak
                     ' and the restore reads D:\Data\Share\city.bak. This relies on the share being
-                    ' named like its folder. An existing file of that name is not overwritten, and
-                    ' it is the one restored.
-                    If File.Exists("\\" & _
+                    ' named like its folder. An existing file of that name is overwritten.
+                    If String.Compare(IO.Path.GetFullPath(Bak_Path), _
+                                      IO.Path.GetFullPath("\\" & _
                                    SQLServerMachineName & "\" & _
                                    IO.Path.GetFileName(Share_Path) & "\" & _
-                                   IO.Path.GetFileName(Bak_Path)) = False Then
+                                   IO.Path.GetFileName(Bak_Path)), True) <> 0 Then
                         Try
                             ' Προσπαθούμε να αντιγράψουμε το αρχείο (*.bak) που επιλέξαμε
                             ' στο κοινόχρηστο φάκελο (Share) του υπολογιστή που βρίσκεται
                             ' ο SQL Server...
                             File.Copy(Bak_Path, "\\" & SQLServerMachineName & "\" & _
                                       IO.Path.GetFileName(Share_Path) & "\" & _
-                                      IO.Path.GetFileName(Bak_Path))
+                                      IO.Path.GetFileName(Bak_Path), True)
                         Catch ex As Exception
                             ' Ενημέρωση για αδύνατη πρόσβαση στο κοινόχρηστο φάκελο (Share)
                             ' του SQL server απομακρυσμένα για αντιγραφή της βάσης
@@ -249,12 +249,11 @@ Partial Public Class frm_ManageDB
                     ' Είμαστε και πάλι σε τοπικό δίκτυο...
                     ' Ενημέρωση και αντιγραφή του αρχείου στον τοπικό φάκελο
                     ' Program Files\ ...
-                    If File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & IO.Path.GetFileName(Bak_Path)) = False Then
+                    If String.Compare(IO.Path.GetFullPath(Bak_Path), IO.Path.GetFullPath(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & IO.Path.GetFileName(Bak_Path)), True) <> 0 Then
                         ' A UNC file is copied into the local Program Files folder before the
-                        ' restore. If a file of that name is already there, that file is used
-                        ' instead.
+                        ' restore. If a file of that name is already there, it is replaced.
                         Try
-                            File.Copy(Bak_Path, Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & IO.Path.GetFileName(Bak_Path))
+                            File.Copy(Bak_Path, Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & IO.Path.GetFileName(Bak_Path), True)
                         Catch ex As Exception
                             Throw New Exception("Για να μπορέσετε να εκτελέσετε την επαναφορά αντιγράψτε" & vbCrLf & _
                                                 "το αρχείο (*.bak) στον υπολογιστή σας.")
