@@ -10,6 +10,7 @@ Public Class frm_Print
 
 #Region "Initialization"
     Public Sub Init(ByVal sReport As String, ByVal sSQL As String, ByVal params As ArrayList)
+        Dim cryRpt As ReportDocument = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim i As Integer
@@ -17,7 +18,7 @@ Public Class frm_Print
             Dim ID As Integer
             SQL = sSQL
             Dim ds As DataSet = GetDataSet(SQL)
-            Dim cryRpt As New ReportDocument
+            cryRpt = New ReportDocument
             ' --- Φορτώνουμε το Report το οποίο αποφασίστηκε
             cryRpt.Load(sReport)
 
@@ -40,6 +41,9 @@ Public Class frm_Print
             End If
             ' With no result table, the viewer gets no source and stays empty.
             If ds.Tables.Count < 1 Then
+                cryRpt.Close()
+                cryRpt.Dispose()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -85,6 +89,10 @@ Public Class frm_Print
             Me.CrystalReportViewer1.ReportSource = cryRpt
 
         Catch ex As Exception
+            If cryRpt IsNot Nothing Then
+                cryRpt.Close()
+                cryRpt.Dispose()
+            End If
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Πρόβλημα...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -96,12 +104,13 @@ Public Class frm_Print
     ''' Unlike Init, this binds the whole DataSet and fills no subreports.
     ''' </summary>
     Public Sub Print(ByVal sReport As String, ByVal sSQL As String, ByVal params As ArrayList)
+        Dim cryRpt As ReportDocument = Nothing
         Try
             Dim i As Integer
             Dim p As Integer
             SQL = sSQL
             Dim ds As DataSet = GetDataSet(SQL)
-            Dim cryRpt As New ReportDocument
+            cryRpt = New ReportDocument
             ' --- Φορτώνουμε το Report το οποίο αποφασίστηκε
             cryRpt.Load(sReport)
             ' --- Φορτώνουμε το DataSet στο cryRpt
@@ -136,6 +145,11 @@ Public Class frm_Print
             Me.CrystalReportViewer1.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Πρόβλημα...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If cryRpt IsNot Nothing Then
+                cryRpt.Close()
+                cryRpt.Dispose()
+            End If
         End Try
     End Sub
 End Class

@@ -43,6 +43,8 @@ namespace CrystalDecisions.CrystalReports.Engine
                 ParameterFields.Add(new ParameterField { Name = line });
         }
 
+        /// Releases the loaded report: its data and parameters.
+        public void Close() { Data = null; ParameterFields.Clear(); }
         public void SetDataSource(DataTable table) => Data = table;
         public void SetDataSource(DataSet dataSet) => Data = dataSet.Tables.Count > 0 ? dataSet.Tables[0] : null;
         public void SetParameterValue(int index, object value) => ParameterFields[index].CurrentValue = value;
