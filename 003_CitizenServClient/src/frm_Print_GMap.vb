@@ -233,11 +233,11 @@ Public Class frm_Print_GMap
     Private Sub MainMap_OnMarkerClick(ByVal item As GMap.NET.WindowsForms.GMapMarker) Handles MainMap.OnMarkerClick
         ' A zero-length array, not Nothing, is handed to the editor as its ID list.
         Dim ssearch(-1) As Integer
-        ' The view is saved before the editor opens so the search that follows can restore it.
-        cView = Me.MainMap.CurrentViewArea
         If item.Tag Is Nothing Then
             Exit Sub
         End If
+        ' The view is saved before the editor opens so the search that follows can restore it.
+        cView = Me.MainMap.CurrentViewArea
         Dim frmE As frm_EditWorkRequest
         Dim dlg_Ret As DialogResult
         Try
