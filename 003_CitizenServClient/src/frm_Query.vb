@@ -52,6 +52,7 @@ Public Class frm_Query
 
                 'TRIM THE STRING
                 s(i) = s(i).TrimStart()
+                If s(i).Length = 0 Then Continue For
 
                 If (s(i).StartsWith("EXEC")) Then
 
@@ -77,7 +78,7 @@ Public Class frm_Query
                         da = New SqlDataAdapter(s(i), cnx)
                         ds.Tables.Add()
 
-                        da.Fill(ds.Tables(i))
+                        da.Fill(ds.Tables(ds.Tables.Count - 1))
                         da.Dispose()
 
                     Else

@@ -51,7 +51,8 @@ Public Class ToolsTests
         TestDb.Use()
         Using f As New frm_Query
             f.Show()
-            f.TextBox1.Text = "select UserName from Torlafen_User where UserID = 1"
+            ' A script that ends with its batch separator leaves an empty last batch.
+            f.TextBox1.Text = "select UserName from Torlafen_User where UserID = 1" & vbCrLf & "--GO--"
             f.ubt_Execute.PerformClick()
             Assert.Equal(1, f.GridEX2.RowCount)
             Assert.Equal("admin", f.GridEX2.GetRow(0).Cells("UserName").Text)
