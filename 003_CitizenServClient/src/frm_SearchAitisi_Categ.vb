@@ -183,7 +183,7 @@ Public Class frm_SearchAitisi_Categ
         Dim item As Aitisi_Categ = CType(rw.DataRow, Aitisi_Categ)
 
         Try
-            Dim frm As New frm_EditAitisi_Categ
+            Using frm As New frm_EditAitisi_Categ
             frm.CurrentIndex = GridEX1.Row
             frm.IDs = ItemsArray
             frm.InitData(item.ACatID)
@@ -196,6 +196,7 @@ Public Class frm_SearchAitisi_Categ
             If frm.ChangesMade Then
                 ShowData()
             End If
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & _
@@ -204,13 +205,14 @@ Public Class frm_SearchAitisi_Categ
     End Sub
     Private Sub NewAitisi_Categ()
         Try
-            Dim frm As New frm_EditAitisi_Categ
+            Using frm As New frm_EditAitisi_Categ
             frm.InitData(-1)
             Dim dlgr As DialogResult = frm.ShowDialog(Me)
 
             If frm.ChangesMade Then
                 ShowData()
             End If
+            End Using
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & _
                         vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
