@@ -27,6 +27,7 @@ Public Class API
         Delete_Record = 0
         Delete = 0
         Delete_Dhmoi = 0
+        Delete_Aitisi_Paralavi = 0
         NewRecord = 5
         New_Record = 5
         [New] = 5

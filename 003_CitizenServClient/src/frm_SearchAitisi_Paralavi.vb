@@ -69,7 +69,7 @@ Public Class frm_SearchAitisi_Paralavi
 
     Private Sub Read_Actions()
         ' Without this permission the context menu stays empty and nothing can be deleted.
-        If API.HasAction(API.Actions.Delete_Dhmoi) Then
+        If API.HasAction(API.Actions.Delete_Aitisi_Paralavi) Then
             mnu_Delete.MenuItems.Add("Διαγραφή εγγραφών", AddressOf Mass_Del)
         End If
 
@@ -190,6 +190,7 @@ Public Class frm_SearchAitisi_Paralavi
             If frm_Edit.ChangesMade Then
                 ShowData()
             End If
+            frm_Edit.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & ControlChars.NewLine & "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -204,6 +205,7 @@ Public Class frm_SearchAitisi_Paralavi
             If frm_Edit.ChangesMade Then
                 ShowData()
             End If
+            frm_Edit.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & ControlChars.NewLine & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
