@@ -37,7 +37,7 @@ Public Class frm_SearchRoles
                 Dim row As GridEX.GridEXRow
                 Dim l_Roles As Role
                 ' Each selected row is deleted on its own. If one fails, earlier deletions stay
-                ' and the grid is not reloaded, since ShowData is skipped.
+                ' and the grid is reloaded after the error is shown.
                 For i As Integer = 0 To GridEX1.SelectedItems.Count - 1
                     row = GridEX1.SelectedItems(i).GetRow
                     If Not row Is Nothing Then
@@ -55,6 +55,7 @@ Public Class frm_SearchRoles
                 Else
                     MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά τη διαγραφή" & vbCrLf & vbCrLf & ex.Message)
                 End If
+                ShowData()
             End Try
         End If
     End Sub
@@ -168,7 +169,7 @@ Public Class frm_SearchRoles
 
         Dim l_Role As Role = row.DataRow
         Try
-            Dim frm As New frm_EditRole
+            Using frm As New frm_EditRole
             frm.CurrentIndex = GridEX1.Row
             frm.IDs = l_IDs
             frm.PreloadData()
@@ -182,6 +183,7 @@ Public Class frm_SearchRoles
                 'refresh data
                 ShowData()
             End If
+            End Using
 
 
         Catch ex As Exception
@@ -192,7 +194,7 @@ Public Class frm_SearchRoles
 
     Private Sub NewRecord()
         Try
-            Dim frm As New frm_EditRole
+            Using frm As New frm_EditRole
             frm.PreloadData()
             frm.InitData(-1)
             Dim res As DialogResult = frm.ShowDialog(Me)
@@ -201,6 +203,7 @@ Public Class frm_SearchRoles
                 'refresh data
                 ShowData()
             End If
+            End Using
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." + vbCrLf + "[" + ex.Message + "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
