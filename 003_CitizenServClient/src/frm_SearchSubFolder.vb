@@ -179,7 +179,7 @@ Public Class frm_SearchSubFolder
 
         Dim myObj As SubFolder = row.DataRow
         Try
-            Dim frm As New frm_EditSubFolder()
+            Using frm As New frm_EditSubFolder()
             frm.CurrentIndex = GridEX1.Row
             frm.IDs = IDRow
 
@@ -188,6 +188,7 @@ Public Class frm_SearchSubFolder
             Me.Cursor = Cursors.Default
             Dim dr As DialogResult = frm.ShowDialog(Me)
             If frm.ChangesMade Then Call ShowData()
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -197,12 +198,13 @@ Public Class frm_SearchSubFolder
     End Sub
     Private Sub NewProt_SubFolder()
         Try
-            Dim frm As New frm_EditSubFolder()
+            Using frm As New frm_EditSubFolder()
 
             ' -1 tells the edit form to start a new record.
             frm.InitData(-1)
             Dim dr As DialogResult = frm.ShowDialog(Me)
             If frm.ChangesMade Then Call ShowData()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
