@@ -203,6 +203,7 @@ Public Class frm_SearchTorlafen_Argies
 
             ' The grid reloads only when the editor reports a change.
             If Building.ChangesMade Then ShowData()
+            Building.Dispose()
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -218,6 +219,7 @@ Public Class frm_SearchTorlafen_Argies
             Torlafen_Argies.InitData("")
             Torlafen_Argies.ShowDialog(Me)
             If Torlafen_Argies.ChangesMade Then ShowData()
+            Torlafen_Argies.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -253,7 +255,7 @@ Public Class frm_SearchTorlafen_Argies
         ' so the loop covers all eight columns.
         Dim ArgData(1, 7) As String
 
-        ' Any exception ends the remaining inserts with no message; rows inserted before it stay
+        ' Any exception ends the remaining inserts and shows a message; rows inserted before it stay
         ' saved.
         Try
             ds = New DataSet
@@ -293,7 +295,8 @@ Public Class frm_SearchTorlafen_Argies
             Next
             ShowData()
         Catch ex As Exception
-
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowData()
         End Try
     End Sub
 
