@@ -34,11 +34,11 @@ Public Class frm_SearchWDept
                     IO.File.Delete(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WDept.gxl")
                 Else
                     'OK Save Layout
-                    Dim stream As Stream
-                    stream = System.IO.File.Create(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WDept.gxl")
-                    GridEX1.SaveLayoutFile(stream)
-                    stream.Flush()
-                    stream.Close()
+                    Using stream As Stream = System.IO.File.Create(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WDept.gxl")
+                        GridEX1.SaveLayoutFile(stream)
+                        stream.Flush()
+                        stream.Close()
+                    End Using
                 End If
             Else
                 'Dims Don't Match Delete Glx
@@ -66,8 +66,12 @@ Public Class frm_SearchWDept
         'Check gridex layout file
         If Dir(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WDept.gxl") <> "" Then
             str = IO.File.OpenRead(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WDept.gxl")
-            GridEX1.LoadLayoutFile(str)
-            str.Close()
+            Try
+                GridEX1.LoadLayoutFile(str)
+            Catch ex As Exception
+            Finally
+                str.Close()
+            End Try
             ' Only when the first column is hidden and still listed in the field chooser does this
             ' remove every other such hidden column from the chooser.
             If (Not GridEX1.RootTable.Columns(0).Visible AndAlso GridEX1.RootTable.Columns(0).ShowInFieldChooser) Then
@@ -244,6 +248,7 @@ Public Class frm_SearchWDept
             If frm.ChangesMade Then
                 ShowData()
             End If
+            frm.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -260,6 +265,7 @@ Public Class frm_SearchWDept
             If frm.ChangesMade Then
                 ShowData()
             End If
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
