@@ -49,9 +49,13 @@ Public Class frm_SearchWResponsible
         ' Dir returns an empty string when the file does not exist, so the layout is loaded only
         ' if this user has saved one.
         If Dir(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WResponsible.gxl") <> "" Then
-            Dim newXMLStream As System.IO.Stream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WResponsible.gxl")
-            GridEX1.LoadLayoutFile(newXMLStream)
-            newXMLStream.Close()
+            Try
+                Using newXMLStream As System.IO.Stream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & DAL.Globals.UserName & "_WResponsible.gxl")
+                    GridEX1.LoadLayoutFile(newXMLStream)
+                End Using
+            Catch ex As Exception
+
+            End Try
 
             ' Columns hidden by the saved layout are taken out of the field chooser as well, but
             ' only when the first column is one of them.
@@ -106,6 +110,7 @@ Public Class frm_SearchWResponsible
             Else
                 MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά τη διαγραφή" & vbCrLf & vbCrLf & ex.Message)
             End If
+            ShowData()
         End Try
 
     End Sub
@@ -216,7 +221,7 @@ Public Class frm_SearchWResponsible
         'Get Current ID
         Dim x_UserType As CitizenServ.Objects.WResponsible = Selected.DataRow
         Try
-            Dim x_Form As New frm_EditWResponsible
+            Using x_Form As New frm_EditWResponsible
             x_Form.CurrentIndex = GridEX1.Row
             x_Form.IDs = Ids
             x_Form.Preload_Data()
@@ -230,6 +235,7 @@ Public Class frm_SearchWResponsible
             If x_Form.ChangesMade Then
                 ShowData()
             End If
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -239,13 +245,14 @@ Public Class frm_SearchWResponsible
 
     Private Sub NewWResponsible()
         Try
-            Dim x_Form As New frm_EditWResponsible
+            Using x_Form As New frm_EditWResponsible
             x_Form.Preload_Data()
             x_Form.InitData(-1)
             Dim dr As DialogResult = x_Form.ShowDialog(Me)
             If x_Form.ChangesMade Then
                 ShowData()
             End If
+            End Using
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
