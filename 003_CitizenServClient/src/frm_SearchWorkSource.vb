@@ -34,14 +34,15 @@ Public Class frm_SearchWorkSource
                 ShowData()
             Catch ex As Exception
                 ' Deletion blocked by references is detected only by this text in the error
-                ' message. The loop stops at the first failure and the grid is not reloaded, so
-                ' rows deleted before it still appear.
+                ' message. The loop stops at the first failure and the grid is then reloaded, so
+                ' rows deleted before it no longer appear.
                 If InStr(ex.Message, "COLUMN REFERENCE constraint 'FK") <> 0 Then
                     MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά τη διαγραφή. Η εγγραφή χρησιμοποιείται.", _
                    "Διαγραφή Εγγραφής...", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
                     MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά τη διαγραφή" & vbNewLine & vbNewLine & ex.Message)
                 End If
+                ShowData()
 
             End Try
         End If
@@ -164,6 +165,7 @@ Public Class frm_SearchWorkSource
 
             ' Reloads only when the edit form reports changes.
             If frmNew.ChangesMade = True Then ShowData()
+            frmNew.Dispose()
 
         Catch ex As Exception
             Cursor = Cursors.Default
@@ -179,6 +181,7 @@ Public Class frm_SearchWorkSource
             Dim dlgR As DialogResult = frmNew.ShowDialog(Me)
 
             If frmNew.ChangesMade = True Then ShowData()
+            frmNew.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & Chr(13) & Chr(10) & _
