@@ -302,6 +302,7 @@ Public Class frm_SearchWorkType
             If frm.ChangesMade = True Then
                 ShowData()
             End If
+            frm.Dispose()
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -331,6 +332,7 @@ Public Class frm_SearchWorkType
             If frm.ChangesMade = True Then
                 ShowData()
             End If
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
