@@ -2,6 +2,7 @@ Imports CitizenServ.Objects
 Imports CitizenServ.DAL
 Imports System.IO
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 
 Public Class frm_SelectReport
     Inherits System.Windows.Forms.Form
@@ -32,6 +33,10 @@ Public Class frm_SelectReport
         grd_Reports_SelectionChanged(Nothing, Nothing)
 
     End Sub
+
+    Private Function ReplaceParam(ByVal sSQL As String, ByVal sName As String, ByVal o As Object) As String
+        Return Regex.Replace(sSQL, Regex.Escape(sName) & "(?!\w)", CStr(o).Replace("$", "$$"))
+    End Function
 
     Private Sub cmb_ReportType_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_ReportType.SelectedValueChanged
         LoadReports()
@@ -233,7 +238,7 @@ Public Class frm_SelectReport
                     Case Else
                 End Select
 
-                sSQL = sSQL.Replace(Me.params.Item(i).Name, o)
+                sSQL = ReplaceParam(sSQL, Me.params.Item(i).Name, o)
 
                 Dim pv As New ParamValue()
                 pv.Name = Me.params.Item(i).Name
@@ -373,7 +378,7 @@ Public Class frm_SelectReport
                     Case Else
                 End Select
 
-                sSQL = sSQL.Replace(Me.params.Item(i).Name, o)
+                sSQL = ReplaceParam(sSQL, Me.params.Item(i).Name, o)
 
                 Dim pv As New ParamValue()
                 pv.Name = Me.params.Item(i).Name

@@ -12,8 +12,13 @@ Public Class ReportTests
         Dim u As String = Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim s1 As Integer = BR_WorkSource.Save_Data(New Table_TwoFields With {.T_Descr = "Πηγή Α " & u})
         Dim s2 As Integer = BR_WorkSource.Save_Data(New Table_TwoFields With {.T_Descr = "Πηγή Β " & u})
-        Dim id As Integer = SaveReport(u, "SELECT WSourceID, WSourceName FROM WorkSource WHERE WSourceName LIKE @Source", {"@Source", "STRING", ""})
-        Using pr As frm_Print = Preview(id, Sub(g) g.GetRow(0).Cells("@Source").Value = "Πηγή Α " & u)
+        ' @Source is a prefix of @SourceFrom and is replaced first.
+        Dim id As Integer = SaveReport(u, "SELECT WSourceID, WSourceName FROM WorkSource WHERE WSourceName LIKE @Source AND WSourceID >= @SourceFrom",
+                                       {"@Source", "STRING", ""}, {"@SourceFrom", "NUMBER", ""})
+        Using pr As frm_Print = Preview(id, Sub(g)
+                                                g.GetRow(0).Cells("@Source").Value = "Πηγή Α " & u
+                                                g.GetRow(0).Cells("@SourceFrom").Value = CStr(s1)
+                                            End Sub)
             Dim viewer As Object = Ctl(pr, "CrystalReportViewer1")
             Assert.Equal({CObj(s1), "Πηγή Α " & u}, CType(viewer.Controls(0).DataSource, DataTable).Rows.Cast(Of DataRow)().Single().ItemArray)
             Assert.Equal("Πηγή Α " & u, viewer.ReportSource.ParameterFields(0).CurrentValue)
@@ -87,7 +92,9 @@ Public Class ReportTests
             Dim reports As Object = Ctl(s, "grd_Reports")
             Assert.True(reports.Find(reports.RootTable.Columns("ReportID"), Janus.Windows.GridEX.ConditionOperator.Equal, id, -1, 1))
             pSet(Ctl(s, "grd_Parameters"))
-            Ctl(s, "bt_PrintPre").PerformClick()
+            Using t As Timer = Answering()
+                Ctl(s, "bt_PrintPre").PerformClick()
+            End Using
         End Using
         Provide_Data.DeleteSqlReport(CStr(id))
         Return Application.OpenForms.OfType(Of frm_Print)().Single()
