@@ -126,7 +126,7 @@ Public Class frm_Stats_Mail_SMS
                         Label2.Text = "Δεν έχει οριστεί τιμή σε Προεπιλεγμένες Τιμές."
                     End If
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
 
             Case "Compl" '*** Αλλαγή State σε Αποδεκτή/Ολοκληρωμένη
@@ -187,7 +187,7 @@ Public Class frm_Stats_Mail_SMS
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
 
 
