@@ -28,8 +28,8 @@ Public Class frm_View_App_Updates
             While bSwap
                 bSwap = False
                 For i = 1 To arrFiles.GetUpperBound(1)
-                    ' Parsing uses the current culture. A name that does not parse throws, and the
-                    ' empty Catch ends loading silently.
+                    ' Parsing uses the current culture. A name that does not parse throws, and
+                    ' loading ends with a message.
                     If Convert.ToDateTime(arrFiles(0, i - 1)) < Convert.ToDateTime(arrFiles(0, i)) Then
                         tmpFInfo(0, 0) = arrFiles(0, i - 1)
                         tmpFInfo(1, 0) = arrFiles(1, i - 1)
@@ -43,6 +43,9 @@ Public Class frm_View_App_Updates
             End While
 
             For k = 0 To arrFiles.GetUpperBound(1)
+                ' The unfilled slots sort last.
+                If arrFiles(1, k) Is Nothing Then Exit For
+                Try
                 Dim doc As XmlDocument = New XmlDocument
                 doc.Load(arrFiles(1, k))
                 Dim nodeList As XmlNodeList = doc.SelectNodes("/update/infos")
@@ -59,8 +62,14 @@ Public Class frm_View_App_Updates
                         ListBox1.Items.Add("")
                     End If
                 End If
+                Catch exFile As Exception
+                    MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάγνωση της αναβάθμισης " & arrFiles(0, k) & "." & vbCrLf _
+                            & "[" & exFile.Message & "]", "Αναβαθμίσεις...")
+                End Try
             Next
         Catch ex As Exception
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάγνωση των αναβαθμίσεων." & vbCrLf _
+                    & "[" & ex.Message & "]", "Αναβαθμίσεις...")
         End Try
     End Sub
 
@@ -69,7 +78,7 @@ Public Class frm_View_App_Updates
     End Sub
 
     Private Sub ubt_Print_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ubt_Print.Click
-        Dim printStreamWriter As StreamWriter
+        Dim printStreamWriter As StreamWriter = Nothing
         Dim i As Integer
         Try
             printStreamWriter = New StreamWriter(Application.StartupPath & "\tmp.txt")
@@ -92,6 +101,10 @@ Public Class frm_View_App_Updates
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την διαδικασία εκτύπωσης." & vbCrLf _
                     & "[" & ex.Message & "]", "Εκτύπωση...")
+        Finally
+            If Not printStreamWriter Is Nothing Then
+                printStreamWriter.Close()
+            End If
         End Try
     End Sub
 
