@@ -70,14 +70,14 @@ Public Class Globals
             Return 0
         End If
         If (dt1 <= dt2) Then
-            Do While dt1 <= dt2
+            Do While dt1 < dt2
                 dt1 = dt1.AddDays(1)
                 If Not (dt1.DayOfWeek = DayOfWeek.Sunday) AndAlso Not (dt1.DayOfWeek = DayOfWeek.Saturday) AndAlso Not Check_Argies(dt1) Then
                     cj += 1
                 End If
             Loop
         Else
-            Do While dt1 >= dt2
+            Do While dt1 > dt2
                 dt2 = dt2.AddDays(1)
                 If Not (dt2.DayOfWeek = DayOfWeek.Sunday) AndAlso Not (dt2.DayOfWeek = DayOfWeek.Saturday) AndAlso Not Check_Argies(dt2) Then
                     cj += 1
@@ -141,7 +141,7 @@ Public Class Globals
     Public Shared Function Check_Argies(ByVal dt As Date) As Boolean
         Dim i As Integer
         Try
-            If (dt.Equals("") = False) Then
+            If (dt.Equals("") = False) AndAlso Argies IsNot Nothing Then
                 For i = 0 To Argies.GetUpperBound(0)
                     If Convert.ToDateTime(Argies(i, 0)).ToString("yyyy-MM-dd") = Convert.ToDateTime(dt).ToString("yyyy-MM-dd") Then
                         Return True
@@ -190,18 +190,22 @@ Public Class Globals
 
             If pAction = "U_R" Then  'Modification -----------------------------------------------
                 cm.CommandText = "Insert into Torlafen_AuditLog (AL_AppID, AL_UserID, AL_PC_Name, AL_Action, AL_Table, AL_Data_Curr, AL_Rec_ID, AL_DateIn) values (@AL_AppID, @AL_UserID, @AL_PC_Name, @AL_Action, @AL_Table, @AL_Data_Curr, @AL_Rec_ID, getdate())"
+                cm.Parameters.AddWithValue("@AL_Rec_ID", Rec_ID)
                 If Not buffer Is Nothing Then
-                    cm.Parameters.AddWithValue("@AL_Rec_ID", Rec_ID)
                     cm.Parameters.AddWithValue("@AL_Data_Curr", buffer)
+                Else
+                    cm.Parameters.Add("@AL_Data_Curr", SqlDbType.VarBinary).Value = DBNull.Value
                 End If
             ElseIf pAction = "D_R" Then 'Deletion ---------------------------------------------
                 cm.CommandText = "Insert into Torlafen_AuditLog (AL_AppID, AL_UserID, AL_PC_Name, AL_Action, AL_Table, AL_Rec_ID, AL_DateIn) values (@AL_AppID, @AL_UserID, @AL_PC_Name, @AL_Action, @AL_Table, @AL_Rec_ID, getdate())"
                 cm.Parameters.AddWithValue("@AL_Rec_ID", Rec_ID)
             ElseIf pAction = "I_R" Then 'Insertion ---------------------------------------------
                 cm.CommandText = "Insert into Torlafen_AuditLog (AL_AppID, AL_UserID, AL_PC_Name, AL_Action, AL_Table, AL_Data_Curr, AL_Rec_ID, AL_DateIn) values (@AL_AppID, @AL_UserID, @AL_PC_Name, @AL_Action, @AL_Table, @AL_Data_Curr, @AL_Rec_ID, getdate())"
+                cm.Parameters.AddWithValue("@AL_Rec_ID", Rec_ID)
                 If Not buffer Is Nothing Then
-                    cm.Parameters.AddWithValue("@AL_Rec_ID", Rec_ID)
                     cm.Parameters.AddWithValue("@AL_Data_Curr", buffer)
+                Else
+                    cm.Parameters.Add("@AL_Data_Curr", SqlDbType.VarBinary).Value = DBNull.Value
                 End If
             ElseIf pAction = "R_D" Then 'Reading ---------------------------------------------
                 cm.CommandText = "Insert into Torlafen_AuditLog (AL_AppID, AL_UserID, AL_PC_Name, AL_Action, AL_Table, AL_Rec_ID, AL_DateIn) values (@AL_AppID, @AL_UserID, @AL_PC_Name, @AL_Action, @AL_Table, @AL_Rec_ID, getdate())"
@@ -222,7 +226,7 @@ Public Class Globals
         Catch ex As Exception
             Throw ex
         Finally
-            cm.Dispose()
+            If cm IsNot Nothing Then cm.Dispose()
             cn.Close()
             cn.Dispose()
         End Try
@@ -346,7 +350,7 @@ Public Class Globals
         Catch ex As Exception
             Throw ex
         Finally
-            dr.Close()
+            If dr IsNot Nothing Then dr.Close()
             cn.Close()
             cn.Dispose()
         End Try
@@ -500,23 +504,27 @@ Public Class Globals
     Public Shared Sub Check_Trace_State()
         Dim cn As SqlConnection = GetNewConnection()
         Dim cm As New SqlCommand()
-        cm.Connection = cn
-        cm.CommandText = "Select Do_T from Torlafen_Ota_Params"
-        Dim dr As SqlDataReader = cm.ExecuteReader()
-        If dr.Read Then
-            Dim do_t As Integer = CInt(dr("Do_T"))
-            If do_t = 0 Then
-                Do_Trace = False
+        Dim dr As SqlDataReader = Nothing
+        Try
+            cm.Connection = cn
+            cm.CommandText = "Select Do_T from Torlafen_Ota_Params"
+            dr = cm.ExecuteReader()
+            If dr.Read Then
+                Dim do_t As Integer = CInt(dr("Do_T"))
+                If do_t = 0 Then
+                    Do_Trace = False
+                Else
+                    Do_Trace = True
+                End If
             Else
-                Do_Trace = True
+                Do_Trace = False
             End If
-        Else
-            Do_Trace = False
-        End If
-        dr.Close()
-        cm.Dispose()
-        cn.Dispose()
-        cn.Close()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cm.Dispose()
+            cn.Dispose()
+            cn.Close()
+        End Try
     End Sub
 
     Public Shared Function Check_Sn(ByVal sn As String, ByVal ver As String, ByVal spath As String) As Integer
@@ -589,6 +597,11 @@ Public Class Globals
         If VatId.Length <> 9 Then
             Return False
         End If
+        For c = 0 To 8
+            If VatId(c) < "0"c OrElse VatId(c) > "9"c Then
+                Return False
+            End If
+        Next c
         For c = 0 To 7
             lValC = CInt(lValC + 2 ^ (8 - c) * CInt(VatId.Substring(c, 1)))
         Next c
@@ -647,10 +660,11 @@ Public Class Globals
             Next
         Catch ex As Exception
             Throw ex
+        Finally
+            da.Dispose()
+            cn.Close()
+            cn.Dispose()
         End Try
-        da.Dispose()
-        cn.Close()
-        cn.Dispose()
         Return ds
     End Function
 

@@ -66,6 +66,8 @@ Public Class DalTests
             ' Mon 24 March to Fri 28 March 2031 counts Tue..Fri less the holiday on Tuesday.
             Assert.Equal(3, Globals.Compute_Ergasimes(New Date(2031, 3, 24), New Date(2031, 3, 28)))
             Assert.Equal(-3, Globals.Compute_Ergasimes(New Date(2031, 3, 28), New Date(2031, 3, 24)))
+            ' Mon 24 to Thu 27 March: Wednesday and Thursday, not the Friday after.
+            Assert.Equal(2, Globals.Compute_Ergasimes(New Date(2031, 3, 24), New Date(2031, 3, 27)))
             ' Two working days after Mon 24 March skip the holiday: Thursday.
             Assert.Equal(New Date(2031, 3, 27), Globals.Compute_Date_WithArgies(New Date(2031, 3, 24), 2))
         Finally

@@ -6,6 +6,7 @@ Public Class RulesTests
         Assert.True(Globals.AFM_IsValid("090000045"))
         Assert.False(Globals.AFM_IsValid("090000046"))
         Assert.False(Globals.AFM_IsValid("09000004"))
+        Assert.False(Globals.AFM_IsValid("09000004A"))
     End Sub
 
     <Fact>
