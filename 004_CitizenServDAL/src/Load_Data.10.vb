@@ -168,9 +168,9 @@ Partial Public Class Load_Data
 
         If pDateIn_To <> "" Then
             Try
-                ' The bound is midnight at the start of the given day, so rows later that same day
-                ' fall outside it.
-                psWHERE = psWHERE & " AND U_DateIn <= '" + Convert.ToDateTime(pDateIn_To).ToString("yyyy-MM-dd") + "'"
+                ' The bound is midnight at the start of the following day, so rows later on the
+                ' given day fall inside it.
+                psWHERE = psWHERE & " AND U_DateIn < '" + Convert.ToDateTime(pDateIn_To).AddDays(1).ToString("yyyy-MM-dd") + "'"
             Catch ex As Exception
 
             End Try
@@ -214,8 +214,10 @@ Partial Public Class Load_Data
         ' placeholder in psWHERE.
         oCmd.Parameters.AddRange(oParams.ToArray())
         Dim o As New Objects.PortalMembers
-        Dim dr As SqlDataReader = oCmd.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
         Dim oColl As New Objects.PortalMembersCollection
+        Try
+        dr = oCmd.ExecuteReader()
         While dr.Read
             o = New Objects.PortalMembers
             o.EDUserID = Convert.ToInt32(dr("EDUserID"))
@@ -254,11 +256,13 @@ Partial Public Class Load_Data
             o.Nomos_Name = "" & dr("Nomos_Name")
             oColl.Add(o)
         End While
-        dr.Close()
-        oCmd.Dispose()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            oCmd.Dispose()
 
-        oConn.Close()
-        oConn.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
 
         Return oColl
     End Function
