@@ -118,8 +118,8 @@ Partial Public Class Load_Data
         Catch ex As Exception
             Throw ex
         Finally
-            oReader.Close()
-            oCmd.Dispose()
+            If oReader IsNot Nothing Then oReader.Close()
+            If oCmd IsNot Nothing Then oCmd.Dispose()
             oConn.Close()
             oConn.Dispose()
         End Try
@@ -139,23 +139,26 @@ Partial Public Class Load_Data
         ActionIDParam.Value = ActionID
         oCmd.Parameters.Add(ActionIDParam)
 
-        oReader = oCmd.ExecuteReader()
-        If oReader.Read() Then
-            oAction.ActionID = Convert.ToInt32(oReader("ActionID"))
-            oAction.ActionDescr = "" & oReader("ActionDescr")
-            oAction.AppID = Convert.ToInt32(oReader("AppID"))
-            If DBNull.Value.Equals(oReader("ActionDateIn")) Then
-                oAction.ActionDateIn = Nothing
-            Else
-                oAction.ActionDateIn = Convert.ToDateTime(oReader("ActionDateIn"))
+        oReader = Nothing
+        Try
+            oReader = oCmd.ExecuteReader()
+            If oReader.Read() Then
+                oAction.ActionID = Convert.ToInt32(oReader("ActionID"))
+                oAction.ActionDescr = "" & oReader("ActionDescr")
+                oAction.AppID = Convert.ToInt32(oReader("AppID"))
+                If DBNull.Value.Equals(oReader("ActionDateIn")) Then
+                    oAction.ActionDateIn = Nothing
+                Else
+                    oAction.ActionDateIn = Convert.ToDateTime(oReader("ActionDateIn"))
+                End If
+                oAction.AppText = "" & oReader("AppText")
             End If
-            oAction.AppText = "" & oReader("AppText")
-        End If
-
-        oReader.Close()
-        oCmd.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
+            oCmd.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
 
         Return oAction
     End Function
