@@ -21,7 +21,9 @@ Partial Public Class Load_Data
         prm.Value = ReportID
         cmd.Parameters.Add(prm)
 
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
+        Try
+        dr = cmd.ExecuteReader()
 
         ' If no row matches, this new Report is returned unfilled rather than Nothing. Callers
         ' can only detect a miss from its fields.
@@ -48,13 +50,15 @@ Partial Public Class Load_Data
 
         End If
 
+        Return obj
+
+        Finally
         ' The reader is closed before the connection it reads from.
-        dr.Close()
+        If dr IsNot Nothing Then dr.Close()
         cmd.Dispose()
         cn.Close()
         cn.Dispose()
-
-        Return obj
+        End Try
 
     End Function 'LoadReportsFromDb
 
@@ -164,7 +168,9 @@ Partial Public Class Load_Data
         cmd.CommandText = strSQL
         cmd.Connection = cn
 
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
+        Try
+        dr = cmd.ExecuteReader()
         Dim oObjCollection As New ReportCollection()
 
         While dr.Read
@@ -187,13 +193,14 @@ Partial Public Class Load_Data
 
         End While
 
-        dr.Close()
+        Return oObjCollection
+
+        Finally
+        If dr IsNot Nothing Then dr.Close()
         cmd.Dispose()
         cn.Close()
         cn.Dispose()
-
-
-        Return oObjCollection
+        End Try
 
     End Function 'LoadAllReportsFromDb
 
@@ -343,7 +350,9 @@ Partial Public Class Load_Data
         cmd.Connection = cn
 
 
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
+        Try
+        dr = cmd.ExecuteReader()
         Dim oObjCollection As New ReportParameterCollection()
 
         While dr.Read
@@ -368,12 +377,14 @@ Partial Public Class Load_Data
 
         End While
 
-        dr.Close()
+        Return oObjCollection
+
+        Finally
+        If dr IsNot Nothing Then dr.Close()
         cmd.Dispose()
         cn.Close()
         cn.Dispose()
-
-        Return oObjCollection
+        End Try
 
     End Function 'LoadAllReportParametersFromDb
 
@@ -509,7 +520,9 @@ Partial Public Class Load_Data
         cmd.Connection = cn
 
 
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
+        Dim dr As SqlDataReader = Nothing
+        Try
+        dr = cmd.ExecuteReader()
         Dim oObjCollection As New DefaultValueCollection()
 
         While dr.Read
@@ -533,12 +546,14 @@ Partial Public Class Load_Data
 
         End While
 
-        dr.Close()
+        Return oObjCollection
+
+        Finally
+        If dr IsNot Nothing Then dr.Close()
         cmd.Dispose()
         cn.Close()
         cn.Dispose()
-
-        Return oObjCollection
+        End Try
 
     End Function 'LoadAllDefaultValueFromDb
 
