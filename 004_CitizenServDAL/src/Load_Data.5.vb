@@ -40,6 +40,7 @@ Partial Public Class Load_Data
     End Function
     Public Overloads Shared Function LoadAllTorlafen_ArgiesFromDb(ByVal p_Date As String, ByVal p_Descr As String, ByVal iCount As Integer) As Torlafen_ArgiesCollection
         Dim conn As SqlClient.SqlConnection = GetNewConnection()
+        Try
 
         Dim p_Top As String = ""
         If iCount <> -1 Then
@@ -83,9 +84,11 @@ Partial Public Class Load_Data
 
         reader.Close()
         loadCommand.Dispose()
-        conn.Close()
-        conn.Dispose()
         Return oTorlafen_ArgiesCollection
+        Finally
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
 
@@ -168,6 +171,7 @@ Partial Public Class Load_Data
 
         Dim s_Folder As String = "SELECT " & p_Top & " " & Folder.Select_Statement & " " & pL1 & " ORDER BY F_Descr"
         Dim loadCommand As New SqlClient.SqlCommand(s_Folder, conn)
+        Try
         ' Each parameter is added under the same test that added its condition. If a condition is
         ' added without its parameter, the command fails at execution.
         If pF_ID <> "" Then
@@ -193,10 +197,12 @@ Partial Public Class Load_Data
         Loop
 
         reader.Close()
-        loadCommand.Dispose()
-        conn.Close()
-        conn.Dispose()
         Return oFolderCollection
+        Finally
+            loadCommand.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
 
@@ -293,6 +299,7 @@ Partial Public Class Load_Data
         ' folder description.
         Dim s_SubFolder As String = "SELECT " & p_Top & " " & SubFolder.Select_Statement & " " & pL1 & " ORDER BY SF.SF_ID asc"
         Dim loadCommand As New SqlClient.SqlCommand(s_SubFolder, conn)
+        Try
         If pSF_ID <> "" Then
             ' Both ids are passed as text, like the id filter on folders.
             loadCommand.Parameters.AddWithValue("@SF_ID", pSF_ID)
@@ -324,10 +331,12 @@ Partial Public Class Load_Data
         Loop
 
         reader.Close()
-        loadCommand.Dispose()
-        conn.Close()
-        conn.Dispose()
         Return oSubFolderCollection
+        Finally
+            loadCommand.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
     'WorkType
@@ -422,6 +431,7 @@ Partial Public Class Load_Data
         ' T1.
         Dim s_Table As String = "SELECT " & p_Top & WorkType.Select_Statement & pL1 & " ORDER BY T1.WTypeName"
         Dim loadCommand As New SqlClient.SqlCommand(s_Table, conn)
+        Try
         If pID <> "" Then
             loadCommand.Parameters.AddWithValue("@pID", pID)
         End If
@@ -453,10 +463,12 @@ Partial Public Class Load_Data
             oTableCollection.Add(oTable)
         Loop
         reader.Close()
-        loadCommand.Dispose()
-        conn.Close()
-        conn.Dispose()
         Return oTableCollection
+        Finally
+            loadCommand.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
     'WorkStatus
@@ -526,6 +538,7 @@ Partial Public Class Load_Data
         ' The filter names bare columns with no alias, because this query has a single table.
         Dim s_Table As String = "SELECT " & p_Top & " WStatusID as pID, WStatusName as PDescr from WorkStatus " & pL1 & " ORDER BY WStatusName"
         Dim loadCommand As New SqlClient.SqlCommand(s_Table, conn)
+        Try
         If pID <> "" Then
             loadCommand.Parameters.AddWithValue("@pID", pID)
         End If
@@ -544,10 +557,12 @@ Partial Public Class Load_Data
             oTableCollection.Add(oTable)
         Loop
         reader.Close()
-        loadCommand.Dispose()
-        conn.Close()
-        conn.Dispose()
         Return oTableCollection
+        Finally
+            loadCommand.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
     End Function
 
     'WorkSource
