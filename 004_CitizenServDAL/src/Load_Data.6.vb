@@ -52,6 +52,7 @@ Partial Public Class Load_Data
 
         ' ExecuteReader needs an open connection and nothing here opens one, so GetNewConnection
         ' must return it already open.
+        Try
         objReader = objSqlCommand.ExecuteReader
         col = New Table_TwoFieldsCollection
 
@@ -67,13 +68,15 @@ Partial Public Class Load_Data
             col.Add(val)
         Loop
 
-        ' The reader is closed before the connection it holds, after every row has been copied
-        ' into col.
-        objReader.Close()
-        objSqlCommand.Dispose()
+        Finally
+            ' The reader is closed before the connection it holds, after every row has been copied
+            ' into col.
+            If objReader IsNot Nothing Then objReader.Close()
+            objSqlCommand.Dispose()
 
-        objSqlConnection.Close()
-        objSqlConnection.Dispose()
+            objSqlConnection.Close()
+            objSqlConnection.Dispose()
+        End Try
         Return col
     End Function
 
@@ -220,6 +223,7 @@ Partial Public Class Load_Data
         If pDescr <> "" Then objSqlCommand.Parameters.AddWithValue("@pDescr", pDescr.Replace("*", "%") & "%")
         val = New Aitisi_Categ
 
+        Try
         objReader = objSqlCommand.ExecuteReader
         col = New Aitisi_CategCollection
 
@@ -241,11 +245,13 @@ Partial Public Class Load_Data
             col.Add(val)
         Loop
 
-        objReader.Close()
-        objSqlCommand.Dispose()
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
+            objSqlCommand.Dispose()
 
-        objSqlConnection.Close()
-        objSqlConnection.Dispose()
+            objSqlConnection.Close()
+            objSqlConnection.Dispose()
+        End Try
         Return col
     End Function
 
@@ -373,6 +379,7 @@ Partial Public Class Load_Data
         val = New Aitisi_Eidos
 
 
+        Try
         objReader = objSqlCommand.ExecuteReader
         col = New Aitisi_EidosCollection
 
@@ -391,11 +398,13 @@ Partial Public Class Load_Data
             col.Add(val)
         Loop
 
-        objReader.Close()
-        objSqlCommand.Dispose()
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
+            objSqlCommand.Dispose()
 
-        objSqlConnection.Close()
-        objSqlConnection.Dispose()
+            objSqlConnection.Close()
+            objSqlConnection.Dispose()
+        End Try
         Return col
     End Function
 
@@ -506,6 +515,7 @@ Partial Public Class Load_Data
         val = New Aitisi_Paralavi
 
 
+        Try
         objReader = objSqlCommand.ExecuteReader
         col = New Aitisi_ParalaviCollection
 
@@ -517,11 +527,13 @@ Partial Public Class Load_Data
             col.Add(val)
         Loop
 
-        objReader.Close()
-        objSqlCommand.Dispose()
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
+            objSqlCommand.Dispose()
 
-        objSqlConnection.Close()
-        objSqlConnection.Dispose()
+            objSqlConnection.Close()
+            objSqlConnection.Dispose()
+        End Try
         Return col
     End Function
 
@@ -650,6 +662,7 @@ Partial Public Class Load_Data
         If pName <> "" Then objSqlCommand.Parameters.AddWithValue("@pName", pName.Replace("*", "%") & "%")
         val = New WDept
 
+        Try
         objReader = objSqlCommand.ExecuteReader
         col = New WDeptCollection
 
@@ -668,11 +681,13 @@ Partial Public Class Load_Data
             col.Add(val)
         Loop
 
-        objReader.Close()
-        objSqlCommand.Dispose()
+        Finally
+            If objReader IsNot Nothing Then objReader.Close()
+            objSqlCommand.Dispose()
 
-        objSqlConnection.Close()
-        objSqlConnection.Dispose()
+            objSqlConnection.Close()
+            objSqlConnection.Dispose()
+        End Try
         Return col
     End Function
 
