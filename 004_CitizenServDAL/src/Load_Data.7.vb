@@ -14,7 +14,7 @@ Partial Public Class Load_Data
 
         Dim oConn As SqlConnection = GetNewConnection()
         Dim oWr As WResponsibleCollection
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oWResponsible As WResponsible
 
         Dim [sTop] As String = ""
@@ -30,6 +30,7 @@ Partial Public Class Load_Data
 
         ' ExecuteReader needs an open connection, so GetNewConnection must return one already
         ' opened.
+        Try
         oReader = oCmd.ExecuteReader()
         oWr = New WResponsibleCollection()
         While oReader.Read()
@@ -56,10 +57,12 @@ Partial Public Class Load_Data
         End While
         ' The reader is closed before the connection it reads from, and the collection is fully
         ' built before either is released.
-        oReader.Close()
-        oCmd.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
+            oCmd.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
         Return oWr
     End Function
 
@@ -72,7 +75,7 @@ Partial Public Class Load_Data
 
         Dim oConn As SqlConnection = GetNewConnection()
         Dim oWr As WResponsibleCollection
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oWResponsible As WResponsible
 
         Dim [sTop] As String = ""
@@ -106,6 +109,7 @@ Partial Public Class Load_Data
         End If
         oWResponsible = New WResponsible()
 
+        Try
         oReader = oCmd.ExecuteReader()
         oWr = New WResponsibleCollection()
         While oReader.Read()
@@ -124,10 +128,12 @@ Partial Public Class Load_Data
             oWResponsible.WRespName_Dept = "" & oReader("WRespName_Dept")
             oWr.Add(oWResponsible)
         End While
-        oReader.Close()
-        oCmd.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
+            oCmd.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
         Return oWr
     End Function
 
@@ -140,7 +146,7 @@ Partial Public Class Load_Data
     ''' </summary>
     Public Shared Function Load_Aitisi_FromDb(ByVal pID As Long) As Aitisi
         Dim oConn As SqlConnection = GetNewConnection()
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oAitisi As New Aitisi()
 
         Dim oCmd As New SqlCommand("SELECT " & Aitisi.Select_Statement & " WHERE AitisiID=@pID", oConn)
@@ -150,6 +156,7 @@ Partial Public Class Load_Data
         oCmd.Parameters.Add(oParamID)
 
 
+        Try
         oReader = oCmd.ExecuteReader()
         ' Only the first matching row is read; any further rows are ignored.
         If oReader.Read() Then
@@ -285,10 +292,12 @@ Partial Public Class Load_Data
             oAitisi.Aitisi_WDeptName = "" & oReader("Aitisi_WDeptName")
 
         End If
-        oReader.Close()
-        oCmd.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
+            oCmd.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
         Return oAitisi
     End Function
 
@@ -301,7 +310,7 @@ Partial Public Class Load_Data
 
         Dim oConn As SqlConnection = GetNewConnection()
         Dim oAit As AitisiCollection
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oAitisi As Aitisi
 
         Dim [sTop] As String = ""
@@ -311,6 +320,7 @@ Partial Public Class Load_Data
         Dim oCmd As New SqlCommand("SELECT " & [sTop] & Aitisi.Select_Statement, oConn)
         oAitisi = New Aitisi()
 
+        Try
         oReader = oCmd.ExecuteReader()
         oAit = New AitisiCollection()
         While oReader.Read()
@@ -447,10 +457,12 @@ Partial Public Class Load_Data
             ' Rows are added in the order the reader returns them.
             oAit.Add(oAitisi)
         End While
-        oReader.Close()
-        oCmd.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
+            oCmd.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
         Return oAit
     End Function
 
