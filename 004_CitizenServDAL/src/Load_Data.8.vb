@@ -26,13 +26,14 @@ Partial Public Class Load_Data
         ' The connection is never opened here, so GetNewConnection must return it already
         ' open. ExecuteReader throws on a closed connection.
         Dim objConnection As SqlConnection = Globals.GetNewConnection()
-        Dim objCommand As SqlCommand
+        Dim objCommand As SqlCommand = Nothing
 
-        Dim objReader As SqlDataReader
+        Dim objReader As SqlDataReader = Nothing
         Dim objAitisi As Aitisi
-        Dim objAitisis As AitisiCollection
+        Dim objAitisis As AitisiCollection = Nothing
         Dim sSQLstring As String
 
+        Try
         ' Only -1 means unlimited. Any other value becomes TOP n, so iCount = 0 returns an
         ' empty collection, and 50 gives "SELECT  TOP 50 " followed by the select list.
         Dim CountStr As String = ""
@@ -49,11 +50,12 @@ Partial Public Class Load_Data
 
         ' Convert.ToDateTime parses with the current culture, but the value is written back as
         ' yyyy-MM-dd, so the SQL literal does not depend on the culture. If the text does not
-        ' parse, the empty Catch leaves this bound out and the query runs without it.
+        ' parse, the exception is passed on to the caller and no query runs.
         If pDateIn_From <> "" Then
             Try
                 sSQLstring = sSQLstring & " AND T1.ADateIn >= '" & Convert.ToDateTime(pDateIn_From).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
+                Throw
             End Try
         End If
 
@@ -63,6 +65,7 @@ Partial Public Class Load_Data
             Try
                 sSQLstring = sSQLstring & " AND T1.ADateIn <= '" & Convert.ToDateTime(pDateIn_To).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
+                Throw
             End Try
         End If
 
@@ -263,13 +266,15 @@ Partial Public Class Load_Data
             objAitisis.Add(objAitisi)
         Loop
 
+        Finally
         ' The reader is closed before the connection it uses, and the returned collection
         ' stays usable after the connection is disposed.
-        objReader.Close()
-        objCommand.Dispose()
+        If objReader IsNot Nothing Then objReader.Close()
+        If objCommand IsNot Nothing Then objCommand.Dispose()
 
         objConnection.Close()
         objConnection.Dispose()
+        End Try
 
         Return objAitisis
     End Function
