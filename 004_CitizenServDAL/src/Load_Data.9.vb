@@ -244,13 +244,14 @@ Partial Public Class Load_Data
         If Not pID = "" Then Sql_String = Sql_String & " AND T1.WorkID=@pID"
 
         ' The date is reduced to its day before it is spliced in. Text that Convert.ToDateTime
-        ' cannot parse reaches the empty Catch, and the query then runs without this filter.
+        ' cannot parse reaches the Catch, and the exception is passed on to the caller.
         If Not pDateIn_From = "" Then
             Try
                 ' The From bound compares against midnight, so it includes the whole From day. For
                 ' example, "15/3" in a day/month culture becomes '....-03-15'.
                 Sql_String = Sql_String & " AND T1.WDateIn >= '" & Convert.ToDateTime(pDateIn_From).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
+                Throw
             End Try
         End If
 
@@ -260,6 +261,7 @@ Partial Public Class Load_Data
                 ' on that day does not match.
                 Sql_String = Sql_String & " AND T1.WDateIn <= '" & Convert.ToDateTime(pDateIn_To).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
+                Throw
             End Try
         End If
 
@@ -285,6 +287,8 @@ Partial Public Class Load_Data
         If Not pReceiveSource = "" Then Cmd.Parameters.AddWithValue("@pReceiveSource", pReceiveSource)
 
         obj = New WorkRequest
+
+        Try
 
         'Get data
         dr = Cmd.ExecuteReader()
@@ -436,11 +440,13 @@ Partial Public Class Load_Data
             Cln.Add(obj)
         Loop
 
+        Finally
         ' Clean up
-        dr.Close()
+        If dr IsNot Nothing Then dr.Close()
         Cmd.Dispose()
         Conn.Close()
         Conn.Dispose()
+        End Try
 
         Return Cln
 
@@ -586,6 +592,8 @@ Partial Public Class Load_Data
 
         obj = New Table_TwoFields
 
+        Try
+
         'Get data
         dr = Cmd.ExecuteReader()
 
@@ -601,11 +609,13 @@ Partial Public Class Load_Data
             Cln.Add(obj)
         Loop
 
+        Finally
         ' Clean up
-        dr.Close()
+        If dr IsNot Nothing Then dr.Close()
         Cmd.Dispose()
         Conn.Close()
         Conn.Dispose()
+        End Try
 
         Return Cln
 
