@@ -14,7 +14,7 @@ Partial Public Class Load_Data
         ' connection.
         Dim sqlConnection1 As SqlClient.SqlConnection = GetNewConnection()
         Dim command As SqlClient.SqlCommand
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
         Dim _Ota As New Ota()
 
         ' Ota.SelectStatement supplies the column list and FROM clause; only the WHERE is added
@@ -25,6 +25,7 @@ Partial Public Class Load_Data
         paramOtaID.Value = OtaID
         command.Parameters.Add(paramOtaID)
 
+        Try
         reader = command.ExecuteReader()
 
         ' When no row matches, a new Ota with default property values is returned, never Nothing.
@@ -86,12 +87,13 @@ Partial Public Class Load_Data
             _Ota.NomarxDescr = "" & reader("NomarxDescr")
         End If
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _Ota
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'UserProcdure
 
@@ -114,7 +116,8 @@ Partial Public Class Load_Data
         ' With no WHERE the whole table is read in OtaDescr order. A TOP limit keeps the first
         ' rows in that order.
         Dim command As New SqlClient.SqlCommand("SELECT " & [sTOP] & " " & Ota.SelectStatement & " ORDER BY OtaDescr", sqlConnection1)
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
+        Try
         reader = command.ExecuteReader()
 
         Dim _Ota As OtaCollection = New OtaCollection()
@@ -173,12 +176,13 @@ Partial Public Class Load_Data
             _Ota.Add(tmp)
         End While
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _Ota
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'LoadAll
 
@@ -263,7 +267,8 @@ Partial Public Class Load_Data
         command = New SqlClient.SqlCommand("SELECT " & [sTOP] & " " & Ota.SelectStatement & " " & sWhere & " ORDER BY OtaDescr", sqlConnection1)
         command.Parameters.AddRange(params.ToArray())
 
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
+        Try
         reader = command.ExecuteReader()
 
         Dim _Ota As OtaCollection = New OtaCollection()
@@ -322,12 +327,13 @@ Partial Public Class Load_Data
             _Ota.Add(tmp)
         End While
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _Ota
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'Search
 
@@ -340,7 +346,7 @@ Partial Public Class Load_Data
 
         Dim sqlConnection1 As SqlClient.SqlConnection = GetNewConnection()
         Dim command As SqlClient.SqlCommand
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
         Dim _DD As New DD()
 
         command = New SqlClient.SqlCommand("SELECT " & DD.SelectStatement & " WHERE  DDID=@DDID", sqlConnection1)
@@ -349,6 +355,7 @@ Partial Public Class Load_Data
         paramDDID.Value = DDID
         command.Parameters.Add(paramDDID)
 
+        Try
         reader = command.ExecuteReader()
 
         If reader.Read() Then
@@ -396,12 +403,13 @@ Partial Public Class Load_Data
             _DD.OtaDescr = "" & reader("OtaDescr")
         End If
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _DD
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'UserProcdure
 
@@ -420,7 +428,8 @@ Partial Public Class Load_Data
 
         Dim sqlConnection1 As SqlClient.SqlConnection = GetNewConnection()
         Dim command As New SqlClient.SqlCommand("SELECT " & [sTOP] & " " & DD.SelectStatement & " ORDER BY DDDescr", sqlConnection1)
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
+        Try
         reader = command.ExecuteReader()
 
         Dim _DD As DDCollection = New DDCollection()
@@ -469,12 +478,13 @@ Partial Public Class Load_Data
             _DD.Add(tmp)
         End While
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _DD
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'LoadAll
 
@@ -546,7 +556,8 @@ Partial Public Class Load_Data
         command = New SqlClient.SqlCommand("SELECT " & [sTOP] & " " & DD.SelectStatement & " " & sWhere & " ORDER BY DDDescr", sqlConnection1)
         command.Parameters.AddRange(params.ToArray())
 
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
+        Try
         reader = command.ExecuteReader()
 
         Dim _DD As DDCollection = New DDCollection()
@@ -595,12 +606,13 @@ Partial Public Class Load_Data
             _DD.Add(tmp)
         End While
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _DD
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'Search
 
@@ -614,7 +626,7 @@ Partial Public Class Load_Data
 
         Dim sqlConnection1 As SqlClient.SqlConnection = GetNewConnection()
         Dim command As SqlClient.SqlCommand
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
         Dim _AppUser As New AppUser()
 
         ' Unlike the Ota and DD lookups, the id column here is qualified with T1.
@@ -624,6 +636,7 @@ Partial Public Class Load_Data
         paramUserID.Value = UserID
         command.Parameters.Add(paramUserID)
 
+        Try
         reader = command.ExecuteReader()
 
         If reader.Read() Then
@@ -646,12 +659,13 @@ Partial Public Class Load_Data
             _AppUser.UserNameNT = "" & reader("UserNameNT")
         End If
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _AppUser
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'UserProcdure
 
@@ -671,7 +685,8 @@ Partial Public Class Load_Data
         Dim sqlConnection1 As SqlClient.SqlConnection = GetNewConnection()
         Dim command As New SqlClient.SqlCommand("SELECT " & [sTOP] & " " & AppUser.SelectStatement & " ORDER BY UserFullName", sqlConnection1)
         Dim _AppUser As AppUser = Nothing
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
+        Try
         reader = command.ExecuteReader()
 
         Dim _AppUsers As AppUserCollection = New AppUserCollection()
@@ -696,12 +711,13 @@ Partial Public Class Load_Data
             _AppUsers.Add(tmp)
         End While
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _AppUsers
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'LoadAll
 
@@ -775,7 +791,8 @@ Partial Public Class Load_Data
         command.Parameters.AddRange(params.ToArray())
 
         Dim _AppUser As AppUser = Nothing
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
+        Try
         reader = command.ExecuteReader()
 
         Dim _AppUsers As AppUserCollection = New AppUserCollection()
@@ -800,12 +817,13 @@ Partial Public Class Load_Data
             _AppUsers.Add(tmp)
         End While
 
-        reader.Close()
-        command.Dispose()
-        sqlConnection1.Close()
-        sqlConnection1.Dispose()
-
         Return _AppUsers
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            command.Dispose()
+            sqlConnection1.Close()
+            sqlConnection1.Dispose()
+        End Try
 
     End Function 'Search
 
