@@ -116,9 +116,9 @@ Partial Public Class Provide_Data
         FProcessParam = New SqlParameter("@SQLQuery", SqlDbType.NVarChar)
         FProcessParam.Value = "" & e.SQLQuery
         objRetVal.Parameters.Add(FProcessParam)
-        ' Input text longer than Size is cut to Size. ReportType keeps 50 characters here but 100
+        ' Input text longer than Size is cut to Size. ReportType keeps 100 characters here, as
         ' in UpdateSqlReport.
-        FProcessParam = New SqlParameter("@ReportType", SqlDbType.NVarChar, 50)
+        FProcessParam = New SqlParameter("@ReportType", SqlDbType.NVarChar, 100)
         FProcessParam.Value = "" & e.ReportType
         objRetVal.Parameters.Add(FProcessParam)
         FProcessParam = New SqlParameter("@Sequence", SqlDbType.Decimal)
@@ -532,9 +532,10 @@ Partial Public Class Provide_Data
         Try
             objRetVal.ExecuteNonQuery()
         Catch ex As Exception
-            ' Failures are written to the console and not rethrown, so the caller cannot tell
+            ' Failures are written to the console and rethrown, so the caller can tell
             ' whether the value was saved.
             Console.WriteLine(ex.Message)
+            Throw ex
         Finally
             cn.Close()
             cn.Dispose()
