@@ -14,6 +14,7 @@ Partial Public Class Provide_Data
     ''' </summary>
     Public Shared Sub UpdateSqlAitisi(ByVal e As Aitisi)
         Dim oConn As SqlConnection = Globals.GetNewConnection()
+        Try
 
         Dim oCmd As New SqlCommand
         oCmd.Connection = oConn
@@ -191,7 +192,6 @@ Partial Public Class Provide_Data
         oparam.Value = e.AitisiID
         oCmd.Parameters.Add(oparam)
 
-        Try
 
 
             oCmd.ExecuteNonQuery()
@@ -271,6 +271,7 @@ Partial Public Class Provide_Data
         Dim NewID As Long = -1
 
         Dim oConn As SqlConnection = Globals.GetNewConnection()
+        Try
         Dim oCmd As New SqlCommand
         oCmd.Connection = oConn
 
@@ -468,7 +469,6 @@ Partial Public Class Provide_Data
         End If
         oCmd.Parameters.Add(oparam)
 
-        Try
             oCmd.ExecuteNonQuery()
             ' This runs on the same connection and before Close, because SQL Server keeps the last
             ' generated identity per session. A new connection would not see it.
