@@ -346,6 +346,7 @@ Dim cmd As New SqlCommand
 cmd.Connection = cn
 
 cmd.CommandText = "UPDATE Torlafen_UserRole SET " & _
+					"UserID=@UserID, RoleID=@RoleID " & _
 					"WHERE " & _
 					"UserID=@UserID AND RoleID=@RoleID"
 Dim prm As SqlParameter
@@ -538,6 +539,7 @@ Dim cmd As New SqlCommand
 cmd.Connection = cn
 
 cmd.CommandText = "UPDATE Torlafen_UserRight SET " & _
+					"RoleID=@RoleID, ActionID=@ActionID " & _
 					"WHERE " & _
 					"RoleID=@RoleID AND ActionID=@ActionID"
 Dim prm As SqlParameter
