@@ -466,7 +466,7 @@ Partial Public Class Provide_Data
 
         Try
             cmd.ExecuteNonQuery()
-            result = LastIdentity(cn)
+            result = e.AppID
         Catch ex As Exception
             Throw ex
         Finally
