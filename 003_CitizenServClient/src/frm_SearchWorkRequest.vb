@@ -67,8 +67,12 @@ Public Class frm_SearchWorkRequest
         OLD_RootTable = GridEX1.RootTable.Columns
         If Dir(Layout_File) <> "" Then
             Dim objStream As System.IO.Stream = System.IO.File.OpenRead(Layout_File)
-            GridEX1.LoadLayoutFile(objStream)
-            objStream.Close()
+            Try
+                GridEX1.LoadLayoutFile(objStream)
+            Catch ex As Exception
+            Finally
+                objStream.Close()
+            End Try
         End If
 
         cmb_Count.Items.Add("50")
@@ -239,6 +243,7 @@ Public Class frm_SearchWorkRequest
             frm.InitData(CInt(row.Cells("WorkID").Value))
             frm.ShowDialog(Me)
             If frm.ChangesMade Then ShowData()
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbNewLine & _
                             "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -257,6 +262,7 @@ Public Class frm_SearchWorkRequest
             frm.InitData(-1)
             frm.ShowDialog(Me)
             If frm.ChangesMade Then ShowData()
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbNewLine & _
                             "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
