@@ -109,8 +109,12 @@ Public Class frm_Search_Aitisi
 
             Dim objStream As System.IO.Stream
             objStream = System.IO.File.OpenRead(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_Aitisi.gxl")
-            GridEX1.LoadLayoutFile(objStream)
-            objStream.Close()
+            Try
+                GridEX1.LoadLayoutFile(objStream)
+            Catch ex As Exception
+            Finally
+                objStream.Close()
+            End Try
 
             ' Only when the first column is hidden but still offered in the field chooser is every
             ' hidden column removed from the chooser.
@@ -510,6 +514,7 @@ Public Class frm_Search_Aitisi
                 ShowData()
                 GridEX1.Find(GridEX1.RootTable.Columns("AitisiID"), Janus.Windows.GridEX.ConditionOperator.Equal, Curr_Obj.AitisiID, -1, 1)
             End If
+            frm.Dispose()
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -537,6 +542,7 @@ Public Class frm_Search_Aitisi
             If frm.ChangesMade Then
                 ShowData()
             End If
+            frm.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbNewLine & _
