@@ -76,8 +76,12 @@ Public Class frm_Search_PortalMembers
         If Dir(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl") <> "" Then
             Dim fs As System.IO.Stream
             fs = System.IO.File.OpenRead(Windows.Forms.Application.StartupPath & "\1032\" & Globals.UserName & "_PortalMembers.gxl")
-            Me.GridEX1.LoadLayoutFile(fs)
-            fs.Close()
+            Try
+                Me.GridEX1.LoadLayoutFile(fs)
+            Catch ex As Exception
+            Finally
+                fs.Close()
+            End Try
             fs = Nothing
 
             ' If the loaded layout hides the first column while it is still offered in the field
@@ -293,6 +297,7 @@ Public Class frm_Search_PortalMembers
             Me.Cursor = Cursors.Default
             Dim d As Windows.Forms.DialogResult = frm.ShowDialog(Me)
             If frm.ChangesMade Then ShowData()
+            frm.Dispose()
         Catch Er As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & Er.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -312,6 +317,7 @@ Public Class frm_Search_PortalMembers
             frm.InitData(-1)
             Dim d As Windows.Forms.DialogResult = frm.ShowDialog(Me)
             If frm.ChangesMade Then ShowData()
+            frm.Dispose()
         Catch Er As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & Er.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
