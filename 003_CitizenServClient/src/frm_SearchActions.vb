@@ -188,6 +188,7 @@ Public Class frm_SearchActions
             Dim c As DialogResult = f.ShowDialog(Me)
             ' The results are reloaded only when the edit form reports changes.
             If f.ChangesMade Then ShowData()
+            f.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
