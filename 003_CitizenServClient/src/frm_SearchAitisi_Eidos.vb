@@ -184,6 +184,7 @@ Partial Public Class frm_SearchAitisi_Eidos
             If f.ChangesMade = True Then
                 ShowData()
             End If
+            f.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             System.Windows.Forms.MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", _
@@ -200,6 +201,7 @@ Partial Public Class frm_SearchAitisi_Eidos
             If f.ChangesMade = True Then
                 ShowData()
             End If
+            f.Dispose()
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", _
                 "Νέα Εγγραφή...", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
