@@ -169,6 +169,7 @@ Public Class frm_SearchProt_Folder
             If frm.ChangesMade Then
                 Call ShowData()
             End If
+            frm.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -184,6 +185,7 @@ Public Class frm_SearchProt_Folder
             If frm.ChangesMade Then
                 Call ShowData()
             End If
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
