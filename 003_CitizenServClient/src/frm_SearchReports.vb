@@ -178,6 +178,7 @@ Public Class frm_SearchReports
             If f.ChangesMade Then
                 ShowData()
             End If
+            f.Dispose()
         Catch ex As Exception
             Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message() & "]", "Διόρθωση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -195,6 +196,7 @@ Public Class frm_SearchReports
             If f.ChangesMade Then
                 ShowData()
             End If
+            f.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message() & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
