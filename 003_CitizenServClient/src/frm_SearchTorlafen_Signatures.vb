@@ -128,6 +128,7 @@ Public Class frm_SearchTorlafen_Signatures
             Cursor = Cursors.Default
             frm.ShowDialog(Me)
             If frm.ChangesMade Then ShowData()
+            frm.Dispose()
         Catch ex As Exception
             Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση στην Βάση Δεδομένων." & vbCrLf & _
@@ -141,6 +142,7 @@ Public Class frm_SearchTorlafen_Signatures
             frm.InitData(-1)
             frm.ShowDialog(Me)
             If frm.ChangesMade Then ShowData()
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την πρόσβαση στην Βάση Δεδομένων." & vbCrLf & _
                             "[" & ex.Message & "]", "Νέα Εγγραφή...", MessageBoxButtons.OK, MessageBoxIcon.Error)
