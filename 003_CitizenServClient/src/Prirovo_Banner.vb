@@ -113,8 +113,7 @@ Public Class Prirovo_Banner
             Set_ThreadSafe_Value()
             pLabel_Value = Space(127)
             Set_ThreadSafe_Value()
-            ' Invoke waits for the UI thread, so the label already holds the 127 spaces and
-            ' Str_Len is 127.
+            ' The label is given the 127 spaces, so Str_Len is 127.
             Str_Len = pLabel_Value.Length
 
             For current = 1 To ThreadMessage.Length
