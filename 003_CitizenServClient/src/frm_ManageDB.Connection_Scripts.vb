@@ -409,7 +409,7 @@ Partial Public Class frm_ManageDB
         Dim V As String
         ' The file is written beside the executable as its name plus ".config", for example
         ' CitizenServ.exe.config. It is rebuilt from scratch, so afterwards it holds only the
-        ' ConString key.
+        ' ConString key and, carried over, the query tool's two passwords.
         xConfigPath = Reflection.Assembly.GetExecutingAssembly().Location
         xConfigPath = System.IO.Path.GetDirectoryName(xConfigPath)
         xSB = New StringBuilder(1024)
@@ -431,6 +431,9 @@ Partial Public Class frm_ManageDB
         End If
 
         xSB.Append(V + vbCrLf)
+        For Each xKey As String In New String() {"Query_Passwd", "Query_Passwd_Trace"}
+            xSB.Append(vbTab + vbTab + "<add key=""" & xKey & """ value=""" & System.Security.SecurityElement.Escape("" & System.Configuration.ConfigurationManager.AppSettings(xKey)) & """></add>" + vbCrLf)
+        Next
         xSB.Append(vbTab + "</appSettings>" + vbCrLf)
         xSB.Append("</configuration>" + vbCrLf)
 

@@ -23,7 +23,7 @@ Public Class frm_QueryPasswd
 
             If (Globals.Do_Trace) Then
 
-                If (Me.txt_passwd.Text = "270779") Then
+                If (String.Equals(Me.txt_passwd.Text, System.Configuration.ConfigurationManager.AppSettings("Query_Passwd_Trace"))) Then
                     Me.DialogResult = DialogResult.OK
                 Else
                     Me.DialogResult = DialogResult.Cancel
@@ -32,7 +32,7 @@ Public Class frm_QueryPasswd
                 Me.Close()
             Else
 
-                If (Me.txt_passwd.Text = "181098") Then
+                If (String.Equals(Me.txt_passwd.Text, System.Configuration.ConfigurationManager.AppSettings("Query_Passwd"))) Then
                     Me.DialogResult = DialogResult.OK
                 Else
                     Me.DialogResult = DialogResult.Cancel

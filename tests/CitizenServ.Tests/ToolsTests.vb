@@ -60,6 +60,18 @@ Public Class ToolsTests
             f.ubt_Execute.PerformClick()
             Assert.Contains("Invalid object name 'No_Such_Table'", f.txt_Errors.Text)
         End Using
+        ' frm_QueryPasswd, which opens the tool, asks for the password its settings hold (the tests'
+        ' own here), and no other.
+        Dim Answer = Function(pPass As String)
+                         Using p As New frm_QueryPasswd
+                             Dim t As Windows.Forms.TextBox = Ctl(p, "txt_passwd")
+                             t.Text = pPass
+                             GetType(Windows.Forms.Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, {New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Enter)})
+                             Return p.DialogResult
+                         End Using
+                     End Function
+        Assert.Equal(Windows.Forms.DialogResult.OK, Answer("Query-Test"))
+        Assert.Equal(Windows.Forms.DialogResult.Cancel, Answer("181098"))
     End Sub
 
 End Class
