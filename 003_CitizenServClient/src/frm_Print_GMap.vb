@@ -366,7 +366,7 @@ Public Class frm_Print_GMap
             Check_String = " and T1.WDateIn >= '" & Format(dt_DateIn_From.BindableValue, "yyyy-MM-dd") & "'"
         End If
         If dt_DateIn_To.BindableValue IsNot DBNull.Value Then
-            Check_String += " and T1.WDateIn <= '" & Format(dt_DateIn_To.BindableValue, "yyyy-MM-dd") & "'"
+            Check_String += " and T1.WDateIn < '" & Format(CDate(dt_DateIn_To.BindableValue).AddDays(1), "yyyy-MM-dd") & "'"
         End If
 
         '=====================================================================

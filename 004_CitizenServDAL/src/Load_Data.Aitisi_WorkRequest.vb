@@ -59,11 +59,11 @@ Partial Public Class Load_Data
             End Try
         End If
 
-        ' Same rule as the lower bound. The upper bound is inclusive and compares against the
-        ' date with no time part.
+        ' Same rule as the lower bound. The upper bound is inclusive: it compares against
+        ' midnight of the next day, so a time on the To day still matches.
         If pDateIn_To <> "" Then
             Try
-                sSQLstring = sSQLstring & " AND T1.ADateIn <= '" & Convert.ToDateTime(pDateIn_To).ToString("yyyy-MM-dd") & "'"
+                sSQLstring = sSQLstring & " AND T1.ADateIn < '" & Convert.ToDateTime(pDateIn_To).AddDays(1).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
                 Throw
             End Try

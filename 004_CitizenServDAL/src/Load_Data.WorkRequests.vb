@@ -257,9 +257,9 @@ Partial Public Class Load_Data
 
         If Not pDateIn_To = "" Then
             Try
-                ' The To bound is also midnight of its day. A WDateIn with a time later than 00:00
-                ' on that day does not match.
-                Sql_String = Sql_String & " AND T1.WDateIn <= '" & Convert.ToDateTime(pDateIn_To).ToString("yyyy-MM-dd") & "'"
+                ' The To bound is midnight of the next day, so the whole To day matches, a WDateIn
+                ' with a time later than 00:00 included.
+                Sql_String = Sql_String & " AND T1.WDateIn < '" & Convert.ToDateTime(pDateIn_To).AddDays(1).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
                 Throw
             End Try

@@ -106,13 +106,17 @@ Public Class ReportTests
         Dim ids As New List(Of Integer)
         For Each c As String() In {({"1", "38.25", "21.73"}), ({"3", "37.98", "23.72"}), ({"1", "", ""})}
             ids.Add(BR_WorkRequest.Save_Data(New WorkRequest With {.WSourceID = 1, .WTypeID = 1, .WStatusID = CInt(c(0)), .WUserID = 1, .WTitle = "Θέμα",
-                                                                   .WText = "Κείμενο", .WDateIn = Today, .WLatitude = c(1), .WLongtitude = c(2)}))
+                                                                   .WText = "Κείμενο", .WDateIn = Now, .WLatitude = c(1), .WLongtitude = c(2)}))
         Next
         Using f As New frm_Print_GMap
             f.Show()
             Dim markers = CType(Ctl(f, "MainMap"), GMapControl).Overlays(0).Markers.Where(Function(m) ids.Contains(CInt(m.Tag))).OrderBy(Function(m) ids.IndexOf(CInt(m.Tag))).ToList()
             Assert.Equal({ids(0), ids(1)}, markers.Select(Function(m) CInt(m.Tag)))
             Assert.Equal({38.25, 21.73, 37.98, 23.72}, markers.SelectMany(Function(m) {m.Position.Lat, m.Position.Lng}))
+            ' Up to today, whatever the requests' time of day.
+            Ctl(f, "dt_DateIn_To").BindableValue = Today
+            Ctl(f, "ubt_Search").PerformClick()
+            Assert.Equal(2, CType(Ctl(f, "MainMap"), GMapControl).Overlays(0).Markers.Where(Function(m) ids.Contains(CInt(m.Tag))).Count())
         End Using
         For Each id As Integer In ids
             Provide_Data.DeleteSqlWorkRequest(CStr(id), "")

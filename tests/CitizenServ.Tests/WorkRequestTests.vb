@@ -45,6 +45,8 @@ Public Class WorkRequestTests
                 Ctl(f, name).BoundID = 1
             Next
             Ctl(f, "adr_Address").AddrRoad = "ΕΡΜΟΥ"
+            ' A date box ticked anew holds the time of day too.
+            Ctl(f, "dt_WDateIn").BindableValue = #3/10/2024 10:30:00 AM#
             Assert.True(f.SaveRecord())
             id = CInt(Ctl(f, "txt_ID").Text)
         End Using
@@ -53,6 +55,8 @@ Public Class WorkRequestTests
             s.Show()
             Ctl(s, "TabControl1").SelectedIndex = 0
             Ctl(s, "txt_AA").Text = "Α" & id
+            ' Up to that day, whatever its time.
+            Ctl(s, "dt_DateIn_To").BindableValue = #3/10/2024#
             Ctl(s, "bt_Search").PerformClick()
             Dim grid As Object = Ctl(s, "GridEX1")
             Assert.Equal(1, grid.RowCount)
@@ -79,6 +83,7 @@ Public Class WorkRequestTests
             Ctl(f, "txt_AProtok").Text = "1234"
             Ctl(f, "cmb_AStatus").BoundID = 2
             Ctl(f, "dt_AProjectEndDate").BindableValue = #5/20/2024#
+            Ctl(f, "dt_ADateIn").BindableValue = #5/10/2024 10:30:00 AM#
             Assert.True(f.SaveRecord())
             id = CInt(Ctl(f, "txt_ID").Text)
         End Using
@@ -91,6 +96,8 @@ Public Class WorkRequestTests
             Assert.Equal(#5/20/2024#, CDate(Ctl(f, "dt_AProjectEndDate").BindableValue).Date)
             Assert.Equal(DBNull.Value, Ctl(f, "dt_AActualEndDate").BindableValue)
         End Using
+        ' The search up to the day it came in finds it, whatever its time.
+        Assert.Equal(1, Load_Data.LoadAll_Aitisi_FromDb(CStr(id), "", "", "", "", "", CStr(#5/10/2024#), "", -1).Count)
         Provide_Data.DeleteSqlAitisi(id, "")
     End Sub
 
