@@ -266,10 +266,9 @@ Partial Public Class frm_Record_History
 
                             For k = 0 To TreeView2.Nodes(c).Nodes.Count - 1
 
-                                ' Children are compared by position k. The two matching nodes must
-                                ' list the same fields in the same order, or an index error goes
-                                ' to the catch.
-                                If Not TreeView2.Nodes(c).Nodes(k).Text = TreeView1.Nodes(j).Nodes(k).Text Then
+                                ' Children are compared by position k. Nodes that list a different
+                                ' number of fields differ, and their children are not indexed.
+                                If TreeView2.Nodes(c).Nodes.Count <> TreeView1.Nodes(j).Nodes.Count OrElse Not TreeView2.Nodes(c).Nodes(k).Text = TreeView1.Nodes(j).Nodes(k).Text Then
                                     RecordsColl_Equal = True
                                 End If
 

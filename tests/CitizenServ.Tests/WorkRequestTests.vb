@@ -112,6 +112,32 @@ Public Class WorkRequestTests
             f.Show()
             Assert.Equal("Η εγγραφή έχει διορθωθεί 1 φορά.", Ctl(f, "Lbl_Info").Text)
         End Using
+
+        ' The rows of a logged data set show as a tree: a row that gained a field since the record
+        ' was made, and a new row, are marked changed, and no error stops the comparison.
+        rec = CStr(New Random().Next(100000, 999999))
+        Globals.User_ID = 1
+        Dim Version = Function(pRows As Object()())
+                          Dim ds As New DataSet
+                          Dim tb As DataTable = ds.Tables.Add("Pics")
+                          tb.Columns.Add("ID") : tb.Columns.Add("Name") : tb.Columns.Add("Note")
+                          For Each r As Object() In pRows
+                              tb.Rows.Add(r)
+                          Next
+                          Return ds
+                      End Function
+        Globals.AuditLog("WorkRequest", Version({New Object() {1, "a.jpg", Nothing}, New Object() {2, "b.jpg", "x"}}), "I_R", rec)
+        Globals.AuditLog("WorkRequest", Version({New Object() {1, "a.jpg", "νέα"}, New Object() {2, "b.jpg", "x"}, New Object() {3, "c.jpg", "y"}}), "U_R", rec)
+        Dim shown As String = Nothing
+        Using t As Windows.Forms.Timer = Answering(Sub(o) shown = o.Text)
+            Using f As New frm_Record_History
+                f.Init_Data(rec, "WorkRequest")
+                f.Show()
+                Dim tree As Windows.Forms.TreeView = Ctl(f, "TreeView2")
+                Assert.Equal({Drawing.Color.Red, Drawing.Color.Empty, Drawing.Color.Red}, tree.Nodes.Cast(Of Windows.Forms.TreeNode).Select(Function(n) n.BackColor).ToArray)
+            End Using
+        End Using
+        Assert.Null(shown)
     End Sub
 
 End Class
