@@ -40,7 +40,7 @@ Partial Public Class Load_Data
                 End If
                 oAppUser.UserName = "" & oReader("UserName")
                 oAppUser.UserFullName = "" & oReader("UserFullName")
-                oAppUser.UserPassNT = "" & oReader("UserPassNT")
+                oAppUser.UserPassNT = DecryptText("" & oReader("UserPassNT"))
                 oAppUser.UserNameNT = "" & oReader("UserNameNT")
             Else
                 ' Check for OLD passwords in HEX format (SQL Server 2000 Backward compatibility)
@@ -69,7 +69,7 @@ Partial Public Class Load_Data
                     End If
                     oAppUser.UserName = "" & oReader("UserName")
                     oAppUser.UserFullName = "" & oReader("UserFullName")
-                    oAppUser.UserPassNT = "" & oReader("UserPassNT")
+                    oAppUser.UserPassNT = DecryptText("" & oReader("UserPassNT"))
                     oAppUser.UserNameNT = "" & oReader("UserNameNT")
 
                     '===================================================================================
@@ -103,7 +103,7 @@ Partial Public Class Load_Data
                         End If
                         oAppUser.UserName = "" & oReader("UserName")
                         oAppUser.UserFullName = "" & oReader("UserFullName")
-                        oAppUser.UserPassNT = "" & oReader("UserPassNT")
+                        oAppUser.UserPassNT = DecryptText("" & oReader("UserPassNT"))
                         oAppUser.UserNameNT = "" & oReader("UserNameNT")
                         '===================================================================================
                         ' CONVERTO LANCIO DELLA FIX: le password in chiaro delle versioni precedenti vengono convertite

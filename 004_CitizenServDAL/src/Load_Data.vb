@@ -655,7 +655,7 @@ Partial Public Class Load_Data
             End If
             _AppUser.UserName = "" & reader("UserName")
             _AppUser.UserFullName = "" & reader("UserFullName")
-            _AppUser.UserPassNT = "" & reader("UserPassNT")
+            _AppUser.UserPassNT = DecryptText("" & reader("UserPassNT"))
             _AppUser.UserNameNT = "" & reader("UserNameNT")
         End If
 
@@ -706,7 +706,7 @@ Partial Public Class Load_Data
             End If
             tmp.UserName = "" & reader("UserName")
             tmp.UserFullName = "" & reader("UserFullName")
-            tmp.UserPassNT = "" & reader("UserPassNT")
+            tmp.UserPassNT = DecryptText("" & reader("UserPassNT"))
             tmp.UserNameNT = "" & reader("UserNameNT")
             _AppUsers.Add(tmp)
         End While
@@ -772,7 +772,7 @@ Partial Public Class Load_Data
         If pUserPassNT <> "" Then
 
             sWhere &= " AND T1.UserPassNT LIKE @pUserPassNT"
-            params.Add(New SqlClient.SqlParameter("@pUserPassNT", pUserPassNT.Replace("*", "%").Replace("*", "%") & "%"))
+            params.Add(New SqlClient.SqlParameter("@pUserPassNT", EncryptText(pUserPassNT.Replace("*", "%").Replace("*", "%")) & "%"))
 
         End If
         If pUserNameNT <> "" Then
@@ -812,7 +812,7 @@ Partial Public Class Load_Data
             End If
             tmp.UserName = "" & reader("UserName")
             tmp.UserFullName = "" & reader("UserFullName")
-            tmp.UserPassNT = "" & reader("UserPassNT")
+            tmp.UserPassNT = DecryptText("" & reader("UserPassNT"))
             tmp.UserNameNT = "" & reader("UserNameNT")
             _AppUsers.Add(tmp)
         End While

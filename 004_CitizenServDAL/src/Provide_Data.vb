@@ -29,7 +29,7 @@ prm.Value = "" & e.UserFullName
 cmd.Parameters.Add(prm)
 
 prm = New SqlParameter("@UserPassNT", SqlDbType.NVarChar, 50)
-prm.Value = "" & e.UserPassNT
+prm.Value = "" & EncryptText(e.UserPassNT)
 cmd.Parameters.Add(prm)
 
 prm = New SqlParameter("@UserNameNT", SqlDbType.NVarChar, 50)

@@ -580,7 +580,7 @@ Partial Public Class Provide_Data
         cmd.Parameters.Add(parUserFullName)
 
         Dim parUserPassNT As New SqlParameter("@UserPassNT", SqlDbType.NVarChar, 50)
-        parUserPassNT.Value = "" & e.UserPassNT
+        parUserPassNT.Value = "" & EncryptText(CStr(e.UserPassNT))
         cmd.Parameters.Add(parUserPassNT)
 
         Dim parUserNameNT As New SqlParameter("@UserNameNT", SqlDbType.NVarChar, 50)

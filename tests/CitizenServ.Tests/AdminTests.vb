@@ -14,9 +14,14 @@ Public Class AdminTests
         u.UserName = name
         u.UserFullName = "Δοκιμαστικός"
         u.UserPass = "pw1"
+        u.UserPassNT = "net1"
         Dim id As Integer = BR_Torlafen_User.Save_Data(u)
         ' Stored encrypted: the login's lookup finds the user by the clear password.
         Assert.Equal(CLng(id), Load_Data.LoadAppUserFromDbWithUserName("pw1", name).UserID)
+        ' The network password is stored encrypted too, and read back clear.
+        Dim StoredNT = Function() Globals.GetDataSet("select UserPassNT from Torlafen_User where UserID = " & id).Tables(0).Rows(0)(0)
+        Assert.Equal(Globals.EncryptText("net1"), StoredNT())
+        Assert.Equal("net1", Load_Data.LoadAppUserFromDb(id).UserPassNT)
 
         ' A new user with the same name, in any letter case, is refused; so is an empty name.
         Dim d As New AppUser
@@ -29,8 +34,10 @@ Public Class AdminTests
         ' The stored user keeps its name on update.
         u.UserID = id
         u.UserFullName = "Άλλος"
+        u.UserPassNT = "net2"
         Assert.Equal(0, BR_Torlafen_User.Save_Data(u))
         Assert.Equal("Άλλος", Load_Data.LoadAppUserFromDb(id).UserFullName)
+        Assert.Equal(Globals.EncryptText("net2"), StoredNT())
     End Sub
 
     ''' <summary>
