@@ -218,9 +218,9 @@ Public Class frm_Main
             If allProcesses.Length > 0 Then
                 For x As Integer = 0 To allProcesses.Length - 1
                     If UCase(allProcesses(x).ProcessName) = UCase("QuaneMex") Then
-                        ' CloseMainWindow only asks the window to close and does not wait for the
-                        ' process to end.
-                        allProcesses(x).CloseMainWindow()
+                        ' CloseMainWindow only asks the window to close, so the process is given
+                        ' time to end before its file is replaced below.
+                        If allProcesses(x).CloseMainWindow() Then allProcesses(x).WaitForExit(10000)
                     End If
                 Next
             End If
